@@ -1,0 +1,60 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents dgReceivingData As System.Windows.Forms.DataGridView
+    Friend WithEvents lblClass As System.Windows.Forms.Label
+    Friend WithEvents btnPaidRequestOutput As System.Windows.Forms.Button
+    Friend WithEvents btnAllBankFormatOutput As System.Windows.Forms.Button
+    Friend WithEvents lblTotalMoney As System.Windows.Forms.Label
+    Friend WithEvents lblTotalCount As System.Windows.Forms.Label
+    Friend WithEvents cmbClass As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlTotalCount As System.Windows.Forms.Panel
+    Friend WithEvents pnlTotalMoney As System.Windows.Forms.Panel
+    Friend WithEvents lblTotalMoneyView As System.Windows.Forms.Label
+    Friend WithEvents lblTotalCountView As System.Windows.Forms.Label
+    Friend WithEvents btnDataRead As System.Windows.Forms.Button
+    Friend WithEvents lblDataStartLine2 As System.Windows.Forms.Label
+    Friend WithEvents txtDataStartLine As System.Windows.Forms.TextBox
+    Friend WithEvents lblDataStartLine As System.Windows.Forms.Label
+    Friend WithEvents grpColumnSetUp As System.Windows.Forms.GroupBox
+    Friend WithEvents txtReceivingBankCode As System.Windows.Forms.TextBox
+    Friend WithEvents txtBillExchangeNumber As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceivingBranchName As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceivingBranchCode As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceivingBankName As System.Windows.Forms.TextBox
+    Friend WithEvents txtBelongCode As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeNumber As System.Windows.Forms.TextBox
+    Friend WithEvents txtNewCode As System.Windows.Forms.TextBox
+    Friend WithEvents txtPaidMoney As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceivingName As System.Windows.Forms.TextBox
+    Friend WithEvents txtBankAccountNumberColumn As System.Windows.Forms.TextBox
+    Friend WithEvents txtAccountItem As System.Windows.Forms.TextBox
+    Friend WithEvents lblNewCodeAttention As System.Windows.Forms.Label
+    Friend WithEvents lblRequired As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark1 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark9 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark8 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark7 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark6 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark5 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark4 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark3 As System.Windows.Forms.Label
+    Friend WithEvents lblRequiredMark2 As System.Windows.Forms.Label
+    Friend WithEvents cmbWorksheet As System.Windows.Forms.ComboBox
+    Friend WithEvents lblWorksheet As System.Windows.Forms.Label
+    Friend WithEvents btnExcelFileSearch As System.Windows.Forms.Button
+    Friend WithEvents lblExcelFile As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents lblMatchDate As System.Windows.Forms.Label
+    Friend WithEvents grpColumnSet As System.Windows.Forms.GroupBox
+    Friend WithEvents btnExcelSetUpSave As System.Windows.Forms.Button
+    Friend WithEvents lstColumn As System.Windows.Forms.ListBox
+    Friend WithEvents btnSetColumn As System.Windows.Forms.Button
+    Friend WithEvents lblInputSuportManual As System.Windows.Forms.Label
+    Friend WithEvents grpPaidRequestInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents grpReceivingInfo As System.Windows.Forms.GroupBox
+
+End Class
