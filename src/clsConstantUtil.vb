@@ -39,6 +39,51 @@ Public Class clsConstantUtil
     End Enum
 
     ''' <summary>
+    ''' Excel設定の項目（入力補助リスト lstColumn の並び順）
+    ''' </summary>
+    Public Enum EXCEL_SETTING
+        RECEIVING_BANK_CODE = 0
+        RECEIVING_BANK_NAME = 1
+        RECEIVING_BRANCH_BANK_CODE = 2
+        RECEIVING_BRANCH_BANK_NAME = 3
+        BILL_EXCHANGE_NUMBER = 4
+        ACCOUNT_ITEM = 5
+        BANK_ACCOUNT_NUMBER_COLUMN = 6
+        RECEIVING_NAME = 7
+        PAID_MONEY = 8
+        NEW_CODE = 9
+        EMPLOYEE_NUMBER = 10
+        BELONG_CODE = 11
+    End Enum
+
+    ''' <summary>
+    ''' 受取人の預金種目コード（accountItemTo と同じ値）。Convert.ToString で数字になるよう定数で持つ。
+    ''' </summary>
+    Public Class ACCOUNT_ITEM
+        Public Const SAVINGS_ACCOUNT As Integer = 1
+        Public Const CURRENT_ACCOUNT As Integer = 2
+        Public Const DEPOSITS As Integer = 4
+        Public Const OTHER As Integer = 9
+    End Class
+
+    ''' <summary>
+    ''' データ読込で受け付ける受取人の預金種目コード
+    ''' </summary>
+    Public Class accountItemsToInt
+        Public Const ToriatuKozaGinko As Integer = 1
+        Public Const ToriatuKozaYuutyo As Integer = 2
+        Public Const ToriatuKozaShinkin As Integer = 4
+        Public Const ToriatuKozaShokoren As Integer = 9
+    End Class
+
+    ''' <summary>
+    ''' 種別コードと受取人名の文字チェックの関係（総合振込）
+    ''' </summary>
+    Public Enum relationExportClassToReceivingBank
+        AllBank = 21
+    End Enum
+
+    ''' <summary>
     ''' Remitter settings for the header record. Being a Structure, it is copied on assignment and
     ''' when passed ByVal, so changes made to a copy do not reach the original.
     ''' </summary>

@@ -18,7 +18,7 @@ Partial Public Class frmMain
     ''' <param name="sender">起動オブジェクト</param>
     ''' <param name="e">イベントデータ</param>
     ''' <remarks></remarks>
-    Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ' Any failure is logged and shown, and the remaining load steps are skipped. The Finally
         ' block still runs.
@@ -164,7 +164,7 @@ Partial Public Class frmMain
     ''' <param name="sender">起動オブジェクト</param>
     ''' <param name="e">イベントデータ</param>
     ''' <remarks></remarks>
-    Private Sub frmMain_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Try
             Dim i As Integer = Me.TabControl.SelectedIndex

@@ -63,6 +63,28 @@ Partial Public Class frmMain
     Friend WithEvents pnlExcelFilePath As System.Windows.Forms.Panel
     Friend WithEvents lblExcelFilePathView As System.Windows.Forms.Label
 
+    'エラー・画面・コントロールの背景色
+    Private errorColor As Color = Color.FromArgb(255, 192, 192)
+    Private formBackColor As Color = Color.FromArgb(240, 240, 240)
+    Private ctrlBackColor As Color = Color.White
+
+    Private xlSheets As Microsoft.Office.Interop.Excel.Sheets
+
+    <DllImport("ole32.dll")> _
+    Private Shared Function GetRunningObjectTable(ByVal reserved As Integer, ByRef prot As IRunningObjectTable) As Integer
+    End Function
+
+    <DllImport("ole32.dll")> _
+    Private Shared Function CreateBindCtx(ByVal reserved As Integer, ByRef ppbc As IBindCtx) As Integer
+    End Function
+
+    Public Sub New()
+        InitializeComponent()
+        lstPaidMainUcInstances = New List(Of ucTabPageInfo)
+        lstPaidSettingUcInstances = New List(Of ucTabPageSetting)
+        receivingDataList = New List(Of clsConstantUtil.receivingData)
+    End Sub
+
 #Region "動的COM参照解放処理"
 
     ''' <summary>
