@@ -1,6 +1,9 @@
 Imports System.Reflection
 Imports System.Threading
 
+' The forms share one UI thread and one set of answers, so tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs the program's forms on one UI thread, as the program does, and answers their dialogs:
 ''' a message box gets the next queued answer (else Yes where it asks, else OK) and its text is
@@ -114,5 +117,32 @@ Public Module TestUi
         If field IsNot Nothing Then Return field.GetValue(target)
         Dim method = target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length)
         Return method.Invoke(target, args)
+    End Function
+    ''' <summary>
+    ''' Types a payer profile into settings tab idx and saves it from the window.
+    ''' </summary>
+    Public Function SaveProfile(ByVal form As frmMain, ByVal idx As Integer, ByVal title As String, Optional ByVal code As String = "1234567890",
+                                Optional ByVal newLine As Boolean = True) As ucTabPageSetting
+        Dim page As ucTabPageSetting = Nothing
+        Run(Sub()
+                form.TabControl.SelectedTab = form.TabPage2
+                form.tbPaidRequestInfo.SelectedIndex = idx
+                page = CType(Member(form, "lstPaidSettingUcInstances"), List(Of ucTabPageSetting))(idx)
+                page.txtTabPageName.Text = title
+                page.txtPaidRequestCode.Text = code
+                page.txtPaidRequestNameKanji.Text = title & "株式会社"
+                page.txtPaidRequestNameKana.Text = "ｶ" & title.Length & " ｼﾔ"
+                page.txtSendingBankCode.Text = "0001"
+                page.txtSendingBankNameKanji.Text = "みずほ銀行"
+                page.txtSendingBankNameKana.Text = "ﾐｽﾞﾎ"
+                page.txtSendingBranchCode.Text = "123"
+                page.txtSendingBranchNameKanji.Text = "本店"
+                page.txtSendingBranchNameKana.Text = "ﾎﾝﾃﾝ"
+                page.cmbAccountItem.SelectedIndex = 1
+                page.txtBankAccountNumber.Text = "7654321"
+                page.chkNewLine.Checked = newLine
+                page.btnTabSave.PerformClick()
+            End Sub)
+        Return page
     End Function
 End Module

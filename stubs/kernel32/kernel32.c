@@ -4,10 +4,6 @@
  * zengin.exe.config maps it to this library with <dllmap>.
  * It reads and writes a plain ini file: [SECTION] lines and KEY=VALUE lines. Section and
  * key names match without regard to case. "\" in a path is read as "/".
- * Mono passes VB's ByVal String arguments as VBByRefStr and, after the call, decodes as many
- * bytes of each buffer as the string had characters; for Japanese text in UTF-8 that cuts a
- * character and throws. So each input is blanked once it has been used (the callers' copies
- * are their own ByVal parameters).
  */
 #include <stdio.h>
 #include <stdlib.h>
@@ -62,13 +58,6 @@ static void readIni(const char *fileName, IniFile *ini)
         ini->lines[ini->count++] = strdup(buf);
     }
     fclose(fp);
-}
-
-static void blankInput(const char *s)
-{
-    if (s != NULL) {
-        memset((char *)s, ' ', strlen(s));
-    }
 }
 
 static int writeIni(const char *fileName, IniFile *ini)
@@ -203,10 +192,6 @@ unsigned int GetPrivateProfileStringA(const char *appName, const char *keyName, 
         }
     }
     freeIni(&ini);
-    blankInput(appName);
-    blankInput(keyName);
-    blankInput(defaultValue);
-    blankInput(fileName);
     if (size == 0) {
         return 0;
     }
@@ -253,9 +238,5 @@ int WritePrivateProfileStringA(const char *appName, const char *keyName, const c
     }
     result = writeIni(fileName, &ini);
     freeIni(&ini);
-    blankInput(appName);
-    blankInput(keyName);
-    blankInput(value);
-    blankInput(fileName);
     return result;
 }
