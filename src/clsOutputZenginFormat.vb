@@ -105,7 +105,7 @@ Public Class clsOutputZenginFormat
             headerRecord += userHeadArea
 
             '1レコードあたり120byteを超えたらCRLF処理を行う
-            If (Not crlfFlg) Then
+            If (crlfFlg) Then
                 headerRecord += vbCrLf
             End If
 
@@ -190,7 +190,7 @@ Public Class clsOutputZenginFormat
                     dataRecordLine += userDataArea
 
                     '1レコードあたり120byteを超えたらCRLF処理を行う
-                    If (Not crlfFlg) Then
+                    If (crlfFlg) Then
                         dataRecordLine += vbCrLf
                     End If
 
@@ -248,7 +248,7 @@ Public Class clsOutputZenginFormat
             'ダミー
             zenginTrailer += userFooterArea
             '最終行も、CRLFでしめる事が仕様書に書いている
-            If (Not crlfFlg) Then
+            If (crlfFlg) Then
                 zenginTrailer += vbCrLf
             End If
 
@@ -275,7 +275,7 @@ Public Class clsOutputZenginFormat
             'ダミー
             endRecord += userEndArea
             '最終行も、CRLFでしめる事が仕様書に書いている
-            If (Not crlfFlg) Then
+            If (crlfFlg) Then
                 endRecord += vbCrLf
             End If
 
