@@ -177,11 +177,11 @@ Partial Public Class frmMain
                     e.Cancel = True
                 End If
             Else
-                ' ReleaseComObject throws on Nothing, so both objects are released only when a
-                ' book is held.
+                ' Both objects are released only when a book is held. releaseComObject logs a
+                ' failure instead of showing it, so closing is never interrupted.
                 If xlBook IsNot Nothing Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)
+                    releaseComObject(xlBook)
+                    releaseComObject(xlBooks)
                 End If
             End If
 

@@ -256,8 +256,13 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub registLink_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles registLink.LinkClicked
-        registLink.LinkVisited = True
-        Process.Start("http://www.vendor.example/furikominin/Auth.html")
+        Try
+            registLink.LinkVisited = True
+            Process.Start("http://www.vendor.example/furikominin/Auth.html")
+        Catch ex As Exception
+            clsWriteLog.WriteLog("frmMain.registLink_LinkClicked", ex)
+            MessageBox.Show(Me, String.Format("エラー！！" & vbCrLf & "{0}", ex.Message), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub cmbClass_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbClass.SelectedIndexChanged

@@ -61,7 +61,7 @@ Partial Class ucTabPageInfo
         Me.lblPaidRequestCodeView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblPaidRequestCodeView.Location = New System.Drawing.Point(175, 15)
         Me.lblPaidRequestCodeView.Name = "lblPaidRequestCodeView"
-        Me.lblPaidRequestCodeView.Size = New System.Drawing.Size(250, 21)
+        Me.lblPaidRequestCodeView.Size = New System.Drawing.Size(230, 21)
         Me.lblPaidRequestCodeView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblPaidRequestNameKanji
@@ -76,7 +76,7 @@ Partial Class ucTabPageInfo
         Me.lblPaidRequestNameKanjiView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblPaidRequestNameKanjiView.Location = New System.Drawing.Point(175, 45)
         Me.lblPaidRequestNameKanjiView.Name = "lblPaidRequestNameKanjiView"
-        Me.lblPaidRequestNameKanjiView.Size = New System.Drawing.Size(250, 21)
+        Me.lblPaidRequestNameKanjiView.Size = New System.Drawing.Size(230, 21)
         Me.lblPaidRequestNameKanjiView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblPaidRequestNameKana
@@ -91,7 +91,7 @@ Partial Class ucTabPageInfo
         Me.lblPaidRequestNameKanaView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblPaidRequestNameKanaView.Location = New System.Drawing.Point(175, 75)
         Me.lblPaidRequestNameKanaView.Name = "lblPaidRequestNameKanaView"
-        Me.lblPaidRequestNameKanaView.Size = New System.Drawing.Size(250, 21)
+        Me.lblPaidRequestNameKanaView.Size = New System.Drawing.Size(230, 21)
         Me.lblPaidRequestNameKanaView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblAccountItem
@@ -106,7 +106,7 @@ Partial Class ucTabPageInfo
         Me.lblAccountItemView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblAccountItemView.Location = New System.Drawing.Point(175, 105)
         Me.lblAccountItemView.Name = "lblAccountItemView"
-        Me.lblAccountItemView.Size = New System.Drawing.Size(250, 21)
+        Me.lblAccountItemView.Size = New System.Drawing.Size(230, 21)
         Me.lblAccountItemView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblBankAccountNumber
@@ -121,97 +121,97 @@ Partial Class ucTabPageInfo
         Me.lblBankAccountNumberView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblBankAccountNumberView.Location = New System.Drawing.Point(175, 135)
         Me.lblBankAccountNumberView.Name = "lblBankAccountNumberView"
-        Me.lblBankAccountNumberView.Size = New System.Drawing.Size(250, 21)
+        Me.lblBankAccountNumberView.Size = New System.Drawing.Size(230, 21)
         Me.lblBankAccountNumberView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblSendingBankCode
         '
         Me.lblSendingBankCode.AutoSize = True
-        Me.lblSendingBankCode.Location = New System.Drawing.Point(440, 18)
+        Me.lblSendingBankCode.Location = New System.Drawing.Point(430, 18)
         Me.lblSendingBankCode.Name = "lblSendingBankCode"
         Me.lblSendingBankCode.Text = "仕向銀行番号"
         '
         'lblSendingBankCodeView
         '
         Me.lblSendingBankCodeView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSendingBankCodeView.Location = New System.Drawing.Point(600, 15)
+        Me.lblSendingBankCodeView.Location = New System.Drawing.Point(590, 15)
         Me.lblSendingBankCodeView.Name = "lblSendingBankCodeView"
-        Me.lblSendingBankCodeView.Size = New System.Drawing.Size(250, 21)
+        Me.lblSendingBankCodeView.Size = New System.Drawing.Size(230, 21)
         Me.lblSendingBankCodeView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblSendingBankNameKanji
         '
         Me.lblSendingBankNameKanji.AutoSize = True
-        Me.lblSendingBankNameKanji.Location = New System.Drawing.Point(440, 48)
+        Me.lblSendingBankNameKanji.Location = New System.Drawing.Point(430, 48)
         Me.lblSendingBankNameKanji.Name = "lblSendingBankNameKanji"
         Me.lblSendingBankNameKanji.Text = "仕向銀行名（漢字）"
         '
         'lblSendingBankNameKanjiView
         '
         Me.lblSendingBankNameKanjiView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSendingBankNameKanjiView.Location = New System.Drawing.Point(600, 45)
+        Me.lblSendingBankNameKanjiView.Location = New System.Drawing.Point(590, 45)
         Me.lblSendingBankNameKanjiView.Name = "lblSendingBankNameKanjiView"
-        Me.lblSendingBankNameKanjiView.Size = New System.Drawing.Size(250, 21)
+        Me.lblSendingBankNameKanjiView.Size = New System.Drawing.Size(230, 21)
         Me.lblSendingBankNameKanjiView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblSendingBankNameKana
         '
         Me.lblSendingBankNameKana.AutoSize = True
-        Me.lblSendingBankNameKana.Location = New System.Drawing.Point(440, 78)
+        Me.lblSendingBankNameKana.Location = New System.Drawing.Point(430, 78)
         Me.lblSendingBankNameKana.Name = "lblSendingBankNameKana"
         Me.lblSendingBankNameKana.Text = "仕向銀行名（半角カナ）"
         '
         'lblSendingBankNameKanaView
         '
         Me.lblSendingBankNameKanaView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSendingBankNameKanaView.Location = New System.Drawing.Point(600, 75)
+        Me.lblSendingBankNameKanaView.Location = New System.Drawing.Point(590, 75)
         Me.lblSendingBankNameKanaView.Name = "lblSendingBankNameKanaView"
-        Me.lblSendingBankNameKanaView.Size = New System.Drawing.Size(250, 21)
+        Me.lblSendingBankNameKanaView.Size = New System.Drawing.Size(230, 21)
         Me.lblSendingBankNameKanaView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblSendingBranchCode
         '
         Me.lblSendingBranchCode.AutoSize = True
-        Me.lblSendingBranchCode.Location = New System.Drawing.Point(440, 108)
+        Me.lblSendingBranchCode.Location = New System.Drawing.Point(430, 108)
         Me.lblSendingBranchCode.Name = "lblSendingBranchCode"
         Me.lblSendingBranchCode.Text = "仕向支店番号"
         '
         'lblSendingBranchCodeView
         '
         Me.lblSendingBranchCodeView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSendingBranchCodeView.Location = New System.Drawing.Point(600, 105)
+        Me.lblSendingBranchCodeView.Location = New System.Drawing.Point(590, 105)
         Me.lblSendingBranchCodeView.Name = "lblSendingBranchCodeView"
-        Me.lblSendingBranchCodeView.Size = New System.Drawing.Size(250, 21)
+        Me.lblSendingBranchCodeView.Size = New System.Drawing.Size(230, 21)
         Me.lblSendingBranchCodeView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblSendingBranchNameKanji
         '
         Me.lblSendingBranchNameKanji.AutoSize = True
-        Me.lblSendingBranchNameKanji.Location = New System.Drawing.Point(440, 138)
+        Me.lblSendingBranchNameKanji.Location = New System.Drawing.Point(430, 138)
         Me.lblSendingBranchNameKanji.Name = "lblSendingBranchNameKanji"
         Me.lblSendingBranchNameKanji.Text = "仕向支店名（漢字）"
         '
         'lblSendingBranchNameKanjiView
         '
         Me.lblSendingBranchNameKanjiView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSendingBranchNameKanjiView.Location = New System.Drawing.Point(600, 135)
+        Me.lblSendingBranchNameKanjiView.Location = New System.Drawing.Point(590, 135)
         Me.lblSendingBranchNameKanjiView.Name = "lblSendingBranchNameKanjiView"
-        Me.lblSendingBranchNameKanjiView.Size = New System.Drawing.Size(250, 21)
+        Me.lblSendingBranchNameKanjiView.Size = New System.Drawing.Size(230, 21)
         Me.lblSendingBranchNameKanjiView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblSendingBranchNameKana
         '
         Me.lblSendingBranchNameKana.AutoSize = True
-        Me.lblSendingBranchNameKana.Location = New System.Drawing.Point(440, 168)
+        Me.lblSendingBranchNameKana.Location = New System.Drawing.Point(430, 168)
         Me.lblSendingBranchNameKana.Name = "lblSendingBranchNameKana"
         Me.lblSendingBranchNameKana.Text = "仕向支店名（半角カナ）"
         '
         'lblSendingBranchNameKanaView
         '
         Me.lblSendingBranchNameKanaView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSendingBranchNameKanaView.Location = New System.Drawing.Point(600, 165)
+        Me.lblSendingBranchNameKanaView.Location = New System.Drawing.Point(590, 165)
         Me.lblSendingBranchNameKanaView.Name = "lblSendingBranchNameKanaView"
-        Me.lblSendingBranchNameKanaView.Size = New System.Drawing.Size(250, 21)
+        Me.lblSendingBranchNameKanaView.Size = New System.Drawing.Size(230, 21)
         Me.lblSendingBranchNameKanaView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'chkEOF

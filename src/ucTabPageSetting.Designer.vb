@@ -65,7 +65,7 @@ Partial Class ucTabPageSetting
         Me.txtTabPageName.Location = New System.Drawing.Point(175, 15)
         Me.txtTabPageName.MaxLength = 20
         Me.txtTabPageName.Name = "txtTabPageName"
-        Me.txtTabPageName.Size = New System.Drawing.Size(250, 23)
+        Me.txtTabPageName.Size = New System.Drawing.Size(230, 23)
         Me.txtTabPageName.TabIndex = 0
         '
         'lblPaidRequestCode
@@ -80,7 +80,7 @@ Partial Class ucTabPageSetting
         Me.txtPaidRequestCode.Location = New System.Drawing.Point(175, 55)
         Me.txtPaidRequestCode.MaxLength = clsConstantUtil.PAID_REQUEST_CODE_LENGTH
         Me.txtPaidRequestCode.Name = "txtPaidRequestCode"
-        Me.txtPaidRequestCode.Size = New System.Drawing.Size(250, 23)
+        Me.txtPaidRequestCode.Size = New System.Drawing.Size(230, 23)
         Me.txtPaidRequestCode.TabIndex = 1
         '
         'lblPaidRequestNameKanji
@@ -95,7 +95,7 @@ Partial Class ucTabPageSetting
         Me.txtPaidRequestNameKanji.Location = New System.Drawing.Point(175, 85)
         Me.txtPaidRequestNameKanji.MaxLength = clsConstantUtil.PAID_REQUEST_NAME_KANJI_LENGTH
         Me.txtPaidRequestNameKanji.Name = "txtPaidRequestNameKanji"
-        Me.txtPaidRequestNameKanji.Size = New System.Drawing.Size(250, 23)
+        Me.txtPaidRequestNameKanji.Size = New System.Drawing.Size(230, 23)
         Me.txtPaidRequestNameKanji.TabIndex = 2
         '
         'lblPaidRequestNameKana
@@ -110,7 +110,7 @@ Partial Class ucTabPageSetting
         Me.txtPaidRequestNameKana.Location = New System.Drawing.Point(175, 115)
         Me.txtPaidRequestNameKana.MaxLength = clsConstantUtil.PAID_REQUEST_NAME_KANA_LENGTH
         Me.txtPaidRequestNameKana.Name = "txtPaidRequestNameKana"
-        Me.txtPaidRequestNameKana.Size = New System.Drawing.Size(250, 23)
+        Me.txtPaidRequestNameKana.Size = New System.Drawing.Size(230, 23)
         Me.txtPaidRequestNameKana.TabIndex = 3
         '
         'lblAccountItem
@@ -125,7 +125,7 @@ Partial Class ucTabPageSetting
         Me.cmbAccountItem.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbAccountItem.Location = New System.Drawing.Point(175, 145)
         Me.cmbAccountItem.Name = "cmbAccountItem"
-        Me.cmbAccountItem.Size = New System.Drawing.Size(250, 23)
+        Me.cmbAccountItem.Size = New System.Drawing.Size(230, 23)
         Me.cmbAccountItem.TabIndex = 4
         '
         'lblBankAccountNumber
@@ -140,97 +140,97 @@ Partial Class ucTabPageSetting
         Me.txtBankAccountNumber.Location = New System.Drawing.Point(175, 175)
         Me.txtBankAccountNumber.MaxLength = clsConstantUtil.BANK_ACCOUNT_NUMBER_LENGTH
         Me.txtBankAccountNumber.Name = "txtBankAccountNumber"
-        Me.txtBankAccountNumber.Size = New System.Drawing.Size(250, 23)
+        Me.txtBankAccountNumber.Size = New System.Drawing.Size(230, 23)
         Me.txtBankAccountNumber.TabIndex = 5
         '
         'lblSendingBankCode
         '
         Me.lblSendingBankCode.AutoSize = True
-        Me.lblSendingBankCode.Location = New System.Drawing.Point(440, 58)
+        Me.lblSendingBankCode.Location = New System.Drawing.Point(430, 58)
         Me.lblSendingBankCode.Name = "lblSendingBankCode"
         Me.lblSendingBankCode.Text = "仕向銀行番号"
         '
         'txtSendingBankCode
         '
-        Me.txtSendingBankCode.Location = New System.Drawing.Point(600, 55)
+        Me.txtSendingBankCode.Location = New System.Drawing.Point(590, 55)
         Me.txtSendingBankCode.MaxLength = clsConstantUtil.SENDING_BANK_CODE_LENGTH
         Me.txtSendingBankCode.Name = "txtSendingBankCode"
-        Me.txtSendingBankCode.Size = New System.Drawing.Size(250, 23)
+        Me.txtSendingBankCode.Size = New System.Drawing.Size(230, 23)
         Me.txtSendingBankCode.TabIndex = 6
         '
         'lblSendingBankNameKanji
         '
         Me.lblSendingBankNameKanji.AutoSize = True
-        Me.lblSendingBankNameKanji.Location = New System.Drawing.Point(440, 88)
+        Me.lblSendingBankNameKanji.Location = New System.Drawing.Point(430, 88)
         Me.lblSendingBankNameKanji.Name = "lblSendingBankNameKanji"
         Me.lblSendingBankNameKanji.Text = "仕向銀行名（漢字）"
         '
         'txtSendingBankNameKanji
         '
-        Me.txtSendingBankNameKanji.Location = New System.Drawing.Point(600, 85)
+        Me.txtSendingBankNameKanji.Location = New System.Drawing.Point(590, 85)
         Me.txtSendingBankNameKanji.MaxLength = clsConstantUtil.SENDING_BANK_NAME_KANJI_LENGTH
         Me.txtSendingBankNameKanji.Name = "txtSendingBankNameKanji"
-        Me.txtSendingBankNameKanji.Size = New System.Drawing.Size(250, 23)
+        Me.txtSendingBankNameKanji.Size = New System.Drawing.Size(230, 23)
         Me.txtSendingBankNameKanji.TabIndex = 7
         '
         'lblSendingBankNameKana
         '
         Me.lblSendingBankNameKana.AutoSize = True
-        Me.lblSendingBankNameKana.Location = New System.Drawing.Point(440, 118)
+        Me.lblSendingBankNameKana.Location = New System.Drawing.Point(430, 118)
         Me.lblSendingBankNameKana.Name = "lblSendingBankNameKana"
         Me.lblSendingBankNameKana.Text = "仕向銀行名（半角カナ）"
         '
         'txtSendingBankNameKana
         '
-        Me.txtSendingBankNameKana.Location = New System.Drawing.Point(600, 115)
+        Me.txtSendingBankNameKana.Location = New System.Drawing.Point(590, 115)
         Me.txtSendingBankNameKana.MaxLength = clsConstantUtil.SENDING_BANK_NAME_KANA_LENGTH
         Me.txtSendingBankNameKana.Name = "txtSendingBankNameKana"
-        Me.txtSendingBankNameKana.Size = New System.Drawing.Size(250, 23)
+        Me.txtSendingBankNameKana.Size = New System.Drawing.Size(230, 23)
         Me.txtSendingBankNameKana.TabIndex = 8
         '
         'lblSendingBranchCode
         '
         Me.lblSendingBranchCode.AutoSize = True
-        Me.lblSendingBranchCode.Location = New System.Drawing.Point(440, 148)
+        Me.lblSendingBranchCode.Location = New System.Drawing.Point(430, 148)
         Me.lblSendingBranchCode.Name = "lblSendingBranchCode"
         Me.lblSendingBranchCode.Text = "仕向支店番号"
         '
         'txtSendingBranchCode
         '
-        Me.txtSendingBranchCode.Location = New System.Drawing.Point(600, 145)
+        Me.txtSendingBranchCode.Location = New System.Drawing.Point(590, 145)
         Me.txtSendingBranchCode.MaxLength = clsConstantUtil.SENDING_BRANCH_CODE_LENGTH
         Me.txtSendingBranchCode.Name = "txtSendingBranchCode"
-        Me.txtSendingBranchCode.Size = New System.Drawing.Size(250, 23)
+        Me.txtSendingBranchCode.Size = New System.Drawing.Size(230, 23)
         Me.txtSendingBranchCode.TabIndex = 9
         '
         'lblSendingBranchNameKanji
         '
         Me.lblSendingBranchNameKanji.AutoSize = True
-        Me.lblSendingBranchNameKanji.Location = New System.Drawing.Point(440, 178)
+        Me.lblSendingBranchNameKanji.Location = New System.Drawing.Point(430, 178)
         Me.lblSendingBranchNameKanji.Name = "lblSendingBranchNameKanji"
         Me.lblSendingBranchNameKanji.Text = "仕向支店名（漢字）"
         '
         'txtSendingBranchNameKanji
         '
-        Me.txtSendingBranchNameKanji.Location = New System.Drawing.Point(600, 175)
+        Me.txtSendingBranchNameKanji.Location = New System.Drawing.Point(590, 175)
         Me.txtSendingBranchNameKanji.MaxLength = clsConstantUtil.SENDING_BRANCH_NAME_KANJI_LENGTH
         Me.txtSendingBranchNameKanji.Name = "txtSendingBranchNameKanji"
-        Me.txtSendingBranchNameKanji.Size = New System.Drawing.Size(250, 23)
+        Me.txtSendingBranchNameKanji.Size = New System.Drawing.Size(230, 23)
         Me.txtSendingBranchNameKanji.TabIndex = 10
         '
         'lblSendingBranchNameKana
         '
         Me.lblSendingBranchNameKana.AutoSize = True
-        Me.lblSendingBranchNameKana.Location = New System.Drawing.Point(440, 208)
+        Me.lblSendingBranchNameKana.Location = New System.Drawing.Point(430, 208)
         Me.lblSendingBranchNameKana.Name = "lblSendingBranchNameKana"
         Me.lblSendingBranchNameKana.Text = "仕向支店名（半角カナ）"
         '
         'txtSendingBranchNameKana
         '
-        Me.txtSendingBranchNameKana.Location = New System.Drawing.Point(600, 205)
+        Me.txtSendingBranchNameKana.Location = New System.Drawing.Point(590, 205)
         Me.txtSendingBranchNameKana.MaxLength = clsConstantUtil.SENDING_BRANCH_NAME_KANA_LENGTH
         Me.txtSendingBranchNameKana.Name = "txtSendingBranchNameKana"
-        Me.txtSendingBranchNameKana.Size = New System.Drawing.Size(250, 23)
+        Me.txtSendingBranchNameKana.Size = New System.Drawing.Size(230, 23)
         Me.txtSendingBranchNameKana.TabIndex = 11
         '
         'chkEOF
@@ -262,7 +262,7 @@ Partial Class ucTabPageSetting
         '
         'btnTabSave
         '
-        Me.btnTabSave.Location = New System.Drawing.Point(570, 285)
+        Me.btnTabSave.Location = New System.Drawing.Point(560, 285)
         Me.btnTabSave.Name = "btnTabSave"
         Me.btnTabSave.Size = New System.Drawing.Size(120, 27)
         Me.btnTabSave.TabIndex = 15
@@ -271,7 +271,7 @@ Partial Class ucTabPageSetting
         '
         'btnTabDel
         '
-        Me.btnTabDel.Location = New System.Drawing.Point(700, 285)
+        Me.btnTabDel.Location = New System.Drawing.Point(690, 285)
         Me.btnTabDel.Name = "btnTabDel"
         Me.btnTabDel.Size = New System.Drawing.Size(120, 27)
         Me.btnTabDel.TabIndex = 16

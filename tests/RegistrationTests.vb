@@ -19,6 +19,11 @@ Public Class RegistrationTests
                 Next
                 Assert.False(form.payAuth)
                 Assert.Equal("", Ini("SERIAL", "SERIAL_NO"))
+
+                ' no browser on these machines: the link says so and the window stays
+                form.registLink.GetType().GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.registLink, {New LinkLabelLinkClickedEventArgs(form.registLink.Links(0))})
+                Assert.StartsWith("エラー！！", Messages.Last())
+                Assert.True(form.Visible)
             End Sub)
         Finish(form)
     End Sub

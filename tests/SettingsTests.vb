@@ -63,6 +63,8 @@ Public Class SettingsTests
     Public Sub ClosingAsksOnlyWhileSettingsAreUnsaved()
         Dim form = StartMain()
         Run(Sub()
+                FileName = DataFile
+                form.btnExcelFileSearch.PerformClick()
                 form.txtDataStartLine.Text = "3"
                 Answers.Enqueue(DialogResult.No)
                 form.btnEnd.PerformClick()
