@@ -9,8 +9,7 @@ Public Class ExcelTests
     Private Shared Function OpenBook() As frmMain
         Dim form = StartMain()
         Run(Sub()
-                FileName = DataFile
-                form.btnExcelFileSearch.PerformClick()
+                ChooseWorkbook(form)
             End Sub)
         Return form
     End Function
@@ -68,8 +67,7 @@ Public Class ExcelTests
         Run(Sub()
                 form.btnDataRead.PerformClick()
                 Assert.Equal("Excelファイルを選択してください。", Messages.Last())
-                FileName = DataFile
-                form.btnExcelFileSearch.PerformClick()
+                ChooseWorkbook(form)
                 form.txtPaidMoney.Text = ""
                 form.btnDataRead.PerformClick()
                 Assert.Equal("Excelファイル設定の入力に誤りがあります。" & vbCrLf & "正しい値に修正してください。", Messages.Last())

@@ -16,8 +16,7 @@ Public Class OutputTests
         SaveProfile(form, 0, "本社", newLine:=newLine)
         Run(Sub()
                 form.TabControl.SelectedTab = form.TabPage1
-                FileName = DataFile
-                form.btnExcelFileSearch.PerformClick()
+                ChooseWorkbook(form)
                 form.cmbWorksheet.SelectedIndex = sheet
                 Answers.Enqueue(DialogResult.Yes)
                 form.btnDataRead.PerformClick()

@@ -112,8 +112,7 @@ Public Class ProfileTests
                 form.TabControl.SelectedTab = form.TabPage1
                 Dim info = CType(form.TabCtrlPaidRequestInfo.TabPages(0).Controls(0), ucTabPageInfo)
                 Assert.False(info.lblSendingBankNameKanaView.Visible)
-                FileName = DataFile
-                form.btnExcelFileSearch.PerformClick()
+                ChooseWorkbook(form)
                 form.btnDataRead.PerformClick()
                 form.lblMatchDateView.Text = "2026/12/16"
                 For Each output In {form.btnAllBankFormatOutput, form.btnPaidRequestOutput}

@@ -63,8 +63,7 @@ Public Class SettingsTests
     Public Sub ClosingAsksOnlyWhileSettingsAreUnsaved()
         Dim form = StartMain()
         Run(Sub()
-                FileName = DataFile
-                form.btnExcelFileSearch.PerformClick()
+                ChooseWorkbook(form)
                 form.txtDataStartLine.Text = "3"
                 Answers.Enqueue(DialogResult.No)
                 form.btnEnd.PerformClick()

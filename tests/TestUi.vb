@@ -99,6 +99,14 @@ Public Module TestUi
         Run(Sub() form.Dispose())
     End Sub
 
+    ''' <summary>
+    ''' ファイル選択 with the test workbook typed into the file dialog (on the UI thread).
+    ''' </summary>
+    Public Sub ChooseWorkbook(ByVal form As frmMain)
+        FileName = DataFile
+        form.btnExcelFileSearch.PerformClick()
+    End Sub
+
     Public ReadOnly Property IniPath As String
         Get
             Return Path.Combine(Application.StartupPath, "zengin.ini")
