@@ -88,6 +88,11 @@ Public Class ProfileTests
                 Assert.Equal("1", Ini("OPTION_1", "CHECK_CRLF"))
                 Assert.Equal("", Ini("PAID_REQUEST_2", "PAID_REQUEST_TITLE"))
                 Assert.DoesNotContain("[OPTION_2]", File.ReadAllText(IniPath))
+                Dim again As New frmMain()
+                again.Show()
+                Assert.Equal({"本社", "支店B"}, again.tbPaidRequestInfo.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+                Assert.Equal({"本社", "支店B"}, again.TabCtrlPaidRequestInfo.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+                again.Dispose()
 
                 Answers.Enqueue(DialogResult.No)
                 form.tbPaidRequestInfo.SelectedIndex = 0
