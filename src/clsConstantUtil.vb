@@ -57,23 +57,23 @@ Public Class clsConstantUtil
     End Enum
 
     ''' <summary>
-    ''' 受取人の預金種目コード（accountItemTo と同じ値）。Convert.ToString で数字になるよう定数で持つ。
+    ''' 受取人の預金種目コード（値は accountItemTo）。Convert.ToString で数字になるよう定数で持つ。
     ''' </summary>
     Public Class ACCOUNT_ITEM
-        Public Const SAVINGS_ACCOUNT As Integer = 1
-        Public Const CURRENT_ACCOUNT As Integer = 2
-        Public Const DEPOSITS As Integer = 4
-        Public Const OTHER As Integer = 9
+        Public Const SAVINGS_ACCOUNT As Integer = accountItemTo.普通預金
+        Public Const CURRENT_ACCOUNT As Integer = accountItemTo.当座預金
+        Public Const DEPOSITS As Integer = accountItemTo.貯蓄預金
+        Public Const OTHER As Integer = accountItemTo.その他
     End Class
 
     ''' <summary>
-    ''' データ読込で受け付ける受取人の預金種目コード
+    ''' データ読込で受け付ける受取人の預金種目コード（値は accountItemTo）
     ''' </summary>
     Public Class accountItemsToInt
-        Public Const ToriatuKozaGinko As Integer = 1
-        Public Const ToriatuKozaYuutyo As Integer = 2
-        Public Const ToriatuKozaShinkin As Integer = 4
-        Public Const ToriatuKozaShokoren As Integer = 9
+        Public Const ToriatuKozaGinko As Integer = accountItemTo.普通預金
+        Public Const ToriatuKozaYuutyo As Integer = accountItemTo.当座預金
+        Public Const ToriatuKozaShinkin As Integer = accountItemTo.貯蓄預金
+        Public Const ToriatuKozaShokoren As Integer = accountItemTo.その他
     End Class
 
     ''' <summary>
