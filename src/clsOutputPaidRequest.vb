@@ -66,10 +66,13 @@ Public Class clsOutputPaidRequest
                 msg = "起動に失敗しました。"
                 MessageBox.Show(msg, "エラー", MessageBoxButtons.OK)
             End If
-        Catch ex As Exception
+        Catch ex As System.ComponentModel.Win32Exception
             clsWriteLog.WriteLog("clsOutputPaidRequest.outputPaidRequest")
             MsgBox("エラー！！" + vbNewLine + "PDFファイルを表示するアプリケーションがありません。" + vbNewLine + _
                    "「.pdf」ファイルとアプリケーションの関連付けを行ってください")
+        Catch ex As Exception
+            clsWriteLog.WriteLog("clsOutputPaidRequest.outputPaidRequest", ex)
+            MsgBox("エラー！！" + vbNewLine + ex.Message)
         End Try
 
     End Sub
@@ -78,11 +81,12 @@ Public Class clsOutputPaidRequest
     ''' 振込依頼書作成処理
     ''' </summary>
     Public Sub createPDF(ByVal paidRequest As clsConstantUtil.paidRequest, ByVal receivingDataList As List(Of clsConstantUtil.receivingData), ByRef FilePath As String)
+        Dim fs As FileStream = Nothing
         Try
             'A4サイズの設定
             'Rotate:横設定
             Dim doc As New Document(PageSize.A4.Rotate(), 5, 5, 0, 0)
-            Dim fs As New FileStream(FilePath, FileMode.Create)
+            fs = New FileStream(FilePath, FileMode.Create)
             Dim writer As PdfWriter = PdfWriter.GetInstance(doc, fs)
             Dim currentPage As Integer = 1
             ' Rounds the row count up to pages of 20, with a minimum of one page. For example, 0
@@ -131,6 +135,10 @@ Public Class clsOutputPaidRequest
             writer.Close()
             fs.Close()
         Catch ex As Exception
+            ' The file is released, so a later attempt can write it again.
+            If Not fs Is Nothing Then
+                fs.Close()
+            End If
             clsWriteLog.WriteLog("clsOutputPaidRequest.createPDF")
             Throw ex
         End Try

@@ -21,7 +21,7 @@ Public Class clsWriteLog
             'logファイル名（本日日付）
             Dim logFile As String = logFolder + "\" + nowTime.ToString("yyyy") + nowTime.ToString("MM") + nowTime.ToString("dd") + ".log"
             '明日の日付のファイルがあれば削除
-            System.IO.File.Delete(logFolder + "\" + nowTime.ToString("yyyy") + nowTime.ToString("MM") + nowTime.AddDays(1).ToString("dd") + ".log")
+            System.IO.File.Delete(logFolder + "\" + nowTime.AddDays(1).ToString("yyyyMMdd") + ".log")
             'ファイル本文作成
             Dim log As String = nowTime.ToString("yyyy/MM/dd HH:mm:ss") + vbTab + msg
             '例外が存在する場合

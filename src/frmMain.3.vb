@@ -38,7 +38,7 @@ Partial Public Class frmMain
                 '未設定
                 txtReceivingBankCode.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtReceivingBankCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBankCode.Text, "^[A-z]+$") Or Regex.IsMatch(txtReceivingBankCode.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtReceivingBankCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBankCode.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtReceivingBankCode.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtReceivingBankCode.BackColor = errorColor
                 errFlg = True
@@ -51,7 +51,7 @@ Partial Public Class frmMain
                 '未設定
                 txtReceivingBankName.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtReceivingBankName.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBankName.Text, "^[A-z]+$") Or Regex.IsMatch(txtReceivingBankName.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtReceivingBankName.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBankName.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtReceivingBankName.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtReceivingBankName.BackColor = errorColor
                 errFlg = True
@@ -64,7 +64,7 @@ Partial Public Class frmMain
                 '未設定
                 txtReceivingBranchCode.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtReceivingBranchCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBranchCode.Text, "^[A-z]+$") Or Regex.IsMatch(txtReceivingBranchCode.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtReceivingBranchCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBranchCode.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtReceivingBranchCode.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtReceivingBranchCode.BackColor = errorColor
                 errFlg = True
@@ -77,7 +77,7 @@ Partial Public Class frmMain
                 '未設定
                 txtReceivingBranchName.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtReceivingBranchName.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBranchName.Text, "^[A-z]+$") Or Regex.IsMatch(txtReceivingBranchName.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtReceivingBranchName.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingBranchName.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtReceivingBranchName.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtReceivingBranchName.BackColor = errorColor
                 errFlg = True
@@ -90,7 +90,7 @@ Partial Public Class frmMain
                 '未設定
                 txtAccountItem.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtAccountItem.Text, "^[0-9]+$") And Not Regex.IsMatch(txtAccountItem.Text, "^[A-z]+$") Or Regex.IsMatch(txtAccountItem.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtAccountItem.Text, "^[0-9]+$") And Not Regex.IsMatch(txtAccountItem.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtAccountItem.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtAccountItem.BackColor = errorColor
                 errFlg = True
@@ -103,7 +103,7 @@ Partial Public Class frmMain
                 '未設定
                 txtBankAccountNumberColumn.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtBankAccountNumberColumn.Text, "^[0-9]+$") And Not Regex.IsMatch(txtBankAccountNumberColumn.Text, "^[A-z]+$") Or Regex.IsMatch(txtBankAccountNumberColumn.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtBankAccountNumberColumn.Text, "^[0-9]+$") And Not Regex.IsMatch(txtBankAccountNumberColumn.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtBankAccountNumberColumn.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtBankAccountNumberColumn.BackColor = errorColor
                 errFlg = True
@@ -116,7 +116,7 @@ Partial Public Class frmMain
                 '未設定
                 txtReceivingName.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtReceivingName.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingName.Text, "^[A-z]+$") Or Regex.IsMatch(txtReceivingName.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtReceivingName.Text, "^[0-9]+$") And Not Regex.IsMatch(txtReceivingName.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtReceivingName.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtReceivingName.BackColor = errorColor
                 errFlg = True
@@ -129,7 +129,7 @@ Partial Public Class frmMain
                 '未設定
                 txtPaidMoney.BackColor = errorColor
                 errFlg = True
-            ElseIf Not Regex.IsMatch(txtPaidMoney.Text, "^[0-9]+$") And Not Regex.IsMatch(txtPaidMoney.Text, "^[A-z]+$") Or Regex.IsMatch(txtPaidMoney.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtPaidMoney.Text, "^[0-9]+$") And Not Regex.IsMatch(txtPaidMoney.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtPaidMoney.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtPaidMoney.BackColor = errorColor
                 errFlg = True
@@ -140,7 +140,7 @@ Partial Public Class frmMain
             '手形交換所番号(必須ではない)
             If Not String.IsNullOrEmpty(txtBillExchangeNumber.Text) Then
                 '数値,英字のみでない場合
-                If Not Regex.IsMatch(txtBillExchangeNumber.Text, "^[0-9]+$") And Not Regex.IsMatch(txtBillExchangeNumber.Text, "^[A-z]+$") Or Regex.IsMatch(txtBillExchangeNumber.Text, "^[0]+$") Then
+                If Not Regex.IsMatch(txtBillExchangeNumber.Text, "^[0-9]+$") And Not Regex.IsMatch(txtBillExchangeNumber.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtBillExchangeNumber.Text, "^[0]+$") Then
                     txtBillExchangeNumber.BackColor = errorColor
                     errFlg = True
                 Else
@@ -153,7 +153,7 @@ Partial Public Class frmMain
             If String.IsNullOrEmpty(txtNewCode.Text) Then
 
                 txtNewCode.BackColor = Color.White
-            ElseIf Not Regex.IsMatch(txtNewCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtNewCode.Text, "^[A-z]+$") Or Regex.IsMatch(txtNewCode.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtNewCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtNewCode.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtNewCode.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtNewCode.BackColor = errorColor
                 errFlg = True
@@ -165,7 +165,7 @@ Partial Public Class frmMain
             If String.IsNullOrEmpty(txtEmployeeNumber.Text) Then
 
                 txtEmployeeNumber.BackColor = Color.White
-            ElseIf Not Regex.IsMatch(txtEmployeeNumber.Text, "^[0-9]+$") And Not Regex.IsMatch(txtEmployeeNumber.Text, "^[A-z]+$") Or Regex.IsMatch(txtEmployeeNumber.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtEmployeeNumber.Text, "^[0-9]+$") And Not Regex.IsMatch(txtEmployeeNumber.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtEmployeeNumber.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtEmployeeNumber.BackColor = errorColor
                 errFlg = True
@@ -177,7 +177,7 @@ Partial Public Class frmMain
             If String.IsNullOrEmpty(txtBelongCode.Text) Then
 
                 txtBelongCode.BackColor = Color.White
-            ElseIf Not Regex.IsMatch(txtBelongCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtBelongCode.Text, "^[A-z]+$") Or Regex.IsMatch(txtBelongCode.Text, "^[0]+$") Then
+            ElseIf Not Regex.IsMatch(txtBelongCode.Text, "^[0-9]+$") And Not Regex.IsMatch(txtBelongCode.Text, "^[A-Za-z]+$") Or Regex.IsMatch(txtBelongCode.Text, "^[0]+$") Then
                 '数値のみ,英字のみでない場合
                 txtBelongCode.BackColor = errorColor
                 errFlg = True
@@ -329,14 +329,18 @@ Partial Public Class frmMain
                     GoTo success1
                 Catch ex As Exception
                     ' The wrong-password case is recognised only by the start of the exception
-                    ' message. Every other open failure just clears countFlg and shows no dialog.
+                    ' message. Every other open failure is logged and shown with its message. Both
+                    ' clear countFlg, so the sheet list is not rebuilt.
+                    If callOrigin = "1" Then
+                        '初期処理画面が表示されている場合は閉じる
+                        frmSplashScreen.Invoke(New delegateCloseSplash(AddressOf frmSplashScreen.Close))
+                    End If
+                    Me.Activate()
                     If ex.Message.StartsWith("入力したパスワードは間違っています") Then
-                        If callOrigin = "1" Then
-                            '初期処理画面が表示されている場合は閉じる
-                            frmSplashScreen.Invoke(New delegateCloseSplash(AddressOf frmSplashScreen.Close))
-                        End If
-                        Me.Activate()
                         MessageBox.Show(Me, "パスワードが間違っています。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Else
+                        clsWriteLog.WriteLog("frmMain." & System.Reflection.MethodBase.GetCurrentMethod.Name, ex)
+                        MessageBox.Show(Me, String.Format("エラー！！" & vbCrLf & "{0}", ex.Message), Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                     countFlg = False
                     GoTo success1
@@ -396,7 +400,7 @@ success1:
             End If
 
             If Not Regex.IsMatch(column, "^[0-9]+$") Then
-                If Regex.IsMatch(column, "^[A-z]+$") Then
+                If Regex.IsMatch(column, "^[A-Za-z]+$") Then
                     'A1形式の場合
                     'R1C1形式に変換
                     Return Convert.ToString(xlSheet.Range(column & "1").Column)

@@ -176,9 +176,11 @@ Partial Public Class frmMain
                                     MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     e.Cancel = True
                 End If
-            Else
-                ' Both objects are released only when a book is held. releaseComObject logs a
-                ' failure instead of showing it, so closing is never interrupted.
+            End If
+            If e.Cancel = False Then
+                ' When the form closes, both objects are released if a book is held.
+                ' releaseComObject logs a failure instead of showing it, so closing is never
+                ' interrupted.
                 If xlBook IsNot Nothing Then
                     releaseComObject(xlBook)
                     releaseComObject(xlBooks)

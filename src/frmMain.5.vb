@@ -53,7 +53,7 @@ Partial Public Class frmMain
 
             '別Excel.exeで開かれていれば操作対象を変更する
             If blnIsFileOpen = False Then
-                Dim xlAppOysd As Excel.Application = New Excel.ApplicationClass     'Excel操作アプリケーション
+                Dim xlAppOysd As Excel.Application     'Excel操作アプリケーション
                 Dim targetXlBook = CType(Nothing, Excel.Workbook)
 
                 ' GetObject returns one running Excel instance, and only its workbooks are
@@ -93,9 +93,14 @@ Partial Public Class frmMain
                     xlBook = xlBooks.Open(filePathStr)
                 Catch ex As Exception
                     ' A wrong password is recognised only by the start of Excel's Japanese message
-                    ' text. Any other open failure ends the click without a message.
+                    ' text. Any other open failure is logged and shown with Excel's message. The new
+                    ' instance is shown, so that it is not left running hidden.
+                    xlApp.Visible = True
                     If ex.Message.StartsWith("入力したパスワードは間違っています") Then
                         MessageBox.Show(Me, "パスワードが間違っています。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Else
+                        clsWriteLog.WriteLog("frmMain.btnDataRead_Click", ex)
+                        MessageBox.Show(Me, String.Format("エラー！！" & vbCrLf & "{0}", ex.Message), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                     Exit Sub
                 End Try
@@ -170,13 +175,14 @@ Partial Public Class frmMain
             Me.dgReceivingData.Rows.Clear()
 
             ' An exception on any row stops reading the remaining rows. Rows already added stay in
-            ' the grid and list, and the totals and button logic below still run on them.
+            ' the grid and the totals below count them, but isErrorFind keeps both export buttons
+            ' disabled, so an incomplete read cannot be exported.
             Try
                 'セルの値が編集中の場合へんな値が取得されるため対応が必要
                 For i As Integer = Convert.ToInt32(Me.txtDataStartLine.Text) To finalRow
                     ' Text returns the cell as displayed, with its number format applied, so
                     ' amounts can carry thousands separators that are stripped next.
-                    Dim paidMoneyString As String = xlApp.Cells(i, Convert.ToInt32(paidMoney)).Text 'Stringへ明示的な型変換を行わないと不正なデータが取得されてしまうことがある
+                    Dim paidMoneyString As String = xlSheet.Cells(i, Convert.ToInt32(paidMoney)).Text 'Stringへ明示的な型変換を行わないと不正なデータが取得されてしまうことがある
                     paidMoneyString = paidMoneyString.Replace(",", "")
                     ' Narrow turns full-width digits into half-width, so "１０００" parses as 1000.
                     paidMoneyString = StrConv(paidMoneyString, VbStrConv.Narrow)
@@ -196,7 +202,7 @@ Partial Public Class frmMain
                     End If
                     receivingData = New clsConstantUtil.receivingData()             '毎回NEW
                     receivingData.isErrorFlg = False
-                    receivingData.strReceivingBankCode = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(receivingBankCode)).Text)
+                    receivingData.strReceivingBankCode = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(receivingBankCode)).Text)
                     receivingData.strReceivingBankCode = StrConv(receivingData.strReceivingBankCode, VbStrConv.Narrow)
                     ' A code longer than four characters is left as it is, so the length check
                     ' below rejects it rather than truncating it.
@@ -206,26 +212,26 @@ Partial Public Class frmMain
                     ' The name is converted to uppercase, half-width katakana before the
                     ' character-set check below, so full-width or hiragana input can still pass.
                     ' The result is limited to 15 by substringByLength.
-                    receivingData.strReceivingBankName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlApp.Cells(i, Convert.ToInt32(receivingBankName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 15)
-                    receivingData.strReceivingBranchCode = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(receivingBranchCode)).Text)
+                    receivingData.strReceivingBankName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingBankName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 15)
+                    receivingData.strReceivingBranchCode = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(receivingBranchCode)).Text)
                     receivingData.strReceivingBranchCode = StrConv(receivingData.strReceivingBranchCode, VbStrConv.Narrow)
                     ' Same rule as the bank code, for three characters.
                     If receivingData.strReceivingBranchCode.Length <= 3 Then
                         receivingData.strReceivingBranchCode = clsTextUtil.AddZero(receivingData.strReceivingBranchCode, 3)
                     End If
-                    receivingData.strReceivingBranchName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlApp.Cells(i, Convert.ToInt32(receivingBranchName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 15)
+                    receivingData.strReceivingBranchName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingBranchName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 15)
                     ' An empty column setting means the field is not read and stays unset. The
                     ' check further down only validates a non-empty value.
                     If String.IsNullOrEmpty(billExchangeNumber) = False Then
-                        receivingData.strBillExchangeNumber = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(billExchangeNumber)).Text)
+                        receivingData.strBillExchangeNumber = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(billExchangeNumber)).Text)
                         receivingData.strBillExchangeNumber = StrConv(receivingData.strBillExchangeNumber, VbStrConv.Narrow)
                         If receivingData.strBillExchangeNumber.Length <= 4 Then
                             receivingData.strBillExchangeNumber = clsTextUtil.AddZero(receivingData.strBillExchangeNumber, 4)
                         End If
                     End If
-                    receivingData.strAccountItem = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(accountItem)).Text)
+                    receivingData.strAccountItem = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(accountItem)).Text)
                     receivingData.strAccountItem = StrConv(receivingData.strAccountItem, VbStrConv.Narrow)
-                    receivingData.strBankAccountNumber = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(bankAccountNumber)).Text)
+                    receivingData.strBankAccountNumber = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(bankAccountNumber)).Text)
                     receivingData.strBankAccountNumber = StrConv(receivingData.strBankAccountNumber, VbStrConv.Narrow)
                     ' Same rule for seven characters. A longer account number stays as typed and
                     ' is flagged below.
@@ -234,12 +240,12 @@ Partial Public Class frmMain
                     End If
 
                     ' The receiver name gets the same conversion, with a limit of 30.
-                    receivingData.strReceivingName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlApp.Cells(i, Convert.ToInt32(receivingName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 30)
+                    receivingData.strReceivingName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 30)
                     receivingData.strPaidMoney = paidMoneyString
                     ' When the column is not set or the cell is blank, the new code defaults to
                     ' "0", which still satisfies the single-digit check below.
                     If String.IsNullOrEmpty(newCode) = False Then
-                        receivingData.strNewCode = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(newCode)).Text)
+                        receivingData.strNewCode = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(newCode)).Text)
                         If String.IsNullOrEmpty(receivingData.strNewCode) = True Then
                             receivingData.strNewCode = "0"
                         Else
@@ -251,7 +257,7 @@ Partial Public Class frmMain
                     ' When the column is not set or the cell is blank, the employee number
                     ' defaults to AddZero("0", 10), which the ten-digit check below expects.
                     If String.IsNullOrEmpty(employeeNumber) = False Then
-                        receivingData.strEmployeeNumber = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(employeeNumber)).Text)
+                        receivingData.strEmployeeNumber = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(employeeNumber)).Text)
                         If String.IsNullOrEmpty(receivingData.strEmployeeNumber) = True Then
                             receivingData.strEmployeeNumber = clsTextUtil.AddZero("0", 10)
                         Else
@@ -266,7 +272,7 @@ Partial Public Class frmMain
                     ' The belong code follows the same defaulting and ten-digit rule as the
                     ' employee number.
                     If String.IsNullOrEmpty(belongCode) = False Then
-                        receivingData.strBelongCode = clsTextUtil.trimSpace(xlApp.Cells(i, Convert.ToInt32(belongCode)).Text)
+                        receivingData.strBelongCode = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(belongCode)).Text)
                         If String.IsNullOrEmpty(receivingData.strBelongCode) = True Then
                             receivingData.strBelongCode = clsTextUtil.AddZero("0", 10)
                         Else
@@ -419,8 +425,9 @@ Partial Public Class frmMain
                     End If
                 Next
             Catch ex As Exception
+                isErrorFind = True
                 clsWriteLog.WriteLog("frmMain.btnDataRead_Click", ex)
-                MessageBox.Show(Me, "エラー！！" & vbCrLf & "セル編集中はデータを読込めません。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(Me, String.Format("エラー！！" & vbCrLf & "{0}" & vbCrLf & "セル編集中はデータを読込めません。", ex.Message), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             Me.lblTotalCountView.Text = totalCount.ToString
             ' Format(0, "#,#") gives an empty string, so a zero total is written out as "0" here.
@@ -446,12 +453,13 @@ Partial Public Class frmMain
             Dim retdialogresult As DialogResult
             ' The user decides whether flagged rows block export. Answering No disables both
             ' export buttons until the next read.
-            If isFindInvalildData = True Then
+            If isFindInvalildData = True AndAlso isErrorFind = False Then
                 retdialogresult = MessageBox.Show(Me, "Excelファイルに不正なデータがあります。" & vbCrLf & "エラー行を無視して続行しますか？", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             End If
 
-            ' retdialogresult stays DialogResult.None when no row was flagged. That case falls to
-            ' the row-count branch, so export is enabled only if at least one row was read.
+            ' retdialogresult stays DialogResult.None when no row was flagged or reading stopped on
+            ' an error. That case falls to the last two branches, so export is enabled only if at
+            ' least one row was read and reading finished.
             If (retdialogresult = DialogResult.Yes) Then
                 Me.btnAllBankFormatOutput.Enabled = True
                 Me.btnPaidRequestOutput.Enabled = True
@@ -459,7 +467,7 @@ Partial Public Class frmMain
                 Me.btnAllBankFormatOutput.Enabled = False
                 Me.btnPaidRequestOutput.Enabled = False
                 MessageBox.Show(Me, "Excelを修正し、再度データ読込を行ってください。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf Me.receivingDataList.Count = 0 Then
+            ElseIf Me.receivingDataList.Count = 0 OrElse isErrorFind Then
                 Me.btnAllBankFormatOutput.Enabled = False
                 Me.btnPaidRequestOutput.Enabled = False
             Else

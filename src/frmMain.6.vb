@@ -139,7 +139,7 @@ Partial Public Class frmMain
                         ' A match needs the cell's displayed text, trimmed and made half-width, to
                         ' equal one heading line exactly. The first match wins, going top row
                         ' first and then left to right.
-                        If StrConv(xlApp.Cells(row, col).Text.Trim(), VbStrConv.Narrow).Equals(btnData) Then
+                        If StrConv(xlSheet.Cells(row, col).Text.Trim(), VbStrConv.Narrow).Equals(btnData) Then
                             If xlApp.ReferenceStyle = Excel.XlReferenceStyle.xlA1 Then
                                 ' A relative column with an absolute row gives an address like
                                 ' "C$1", so splitting on "$" leaves just the column letter.
@@ -172,14 +172,18 @@ Partial Public Class frmMain
             e.RowIndex >= 0 AndAlso
             (e.PaintParts And DataGridViewPaintParts.Background) = DataGridViewPaintParts.Background Then
             'セルを描画する
-            e.Graphics.FillRectangle(New SolidBrush(e.CellStyle.BackColor), e.CellBounds)
+            Using backBrush As New SolidBrush(e.CellStyle.BackColor)
+                e.Graphics.FillRectangle(backBrush, e.CellBounds)
+            End Using
 
             'セルが選択されている場合は黒枠で囲む
             If (e.PaintParts And DataGridViewPaintParts.SelectionBackground) = DataGridViewPaintParts.SelectionBackground AndAlso
                         (e.State And DataGridViewElementStates.Selected) = DataGridViewElementStates.Selected Then
                 ' The offset of 1 and the size reduced by 3 keep the 2-pixel pen inside the cell
                 ' bounds.
-                e.Graphics.DrawRectangle(New Pen(Color.Black, 2), e.CellBounds.X + 1, e.CellBounds.Y + 1, e.CellBounds.Width - 3, e.CellBounds.Height - 3)
+                Using framePen As New Pen(Color.Black, 2)
+                    e.Graphics.DrawRectangle(framePen, e.CellBounds.X + 1, e.CellBounds.Y + 1, e.CellBounds.Width - 3, e.CellBounds.Height - 3)
+                End Using
             End If
 
             '背景以外描画する
@@ -332,7 +336,10 @@ Partial Public Class frmMain
         Dim ucTabPageSetting As ucTabPageSetting = CType(sender, ucTabPageSetting)
         removeEventUserControl(ucTabPageSetting)
         ' The page is removed by Index before the list entry, because both use the same position.
+        ' The removed page is disposed with its user control, which frees their window handles.
+        Dim removedTabPage As TabPage = tbPaidRequestInfo.TabPages(ucTabPageSetting.Index)
         tbPaidRequestInfo.TabPages.RemoveAt(ucTabPageSetting.Index)
+        removedTabPage.Dispose()
 
         lstPaidSettingUcInstances.RemoveAt(ucTabPageSetting.Index)
         ' Later profiles move down by one. Deleting Index 1 of 4 renumbers the old 2 and 3 to 1

@@ -67,12 +67,22 @@ Public Class ExcelTests
         Run(Sub()
                 form.btnDataRead.PerformClick()
                 Assert.Equal("Excelファイルを選択してください。", Messages.Last())
+                FileName = Path.Combine(Path.GetTempPath(), "unreadable.xlsx")
+                File.WriteAllText(FileName, "not a workbook")
+                form.btnExcelFileSearch.PerformClick()
+                Assert.StartsWith("エラー！！" & vbCrLf, Messages.Last())
                 ChooseWorkbook(form)
                 form.txtPaidMoney.Text = ""
                 form.btnDataRead.PerformClick()
                 Assert.Equal("Excelファイル設定の入力に誤りがあります。" & vbCrLf & "正しい値に修正してください。", Messages.Last())
                 Assert.Same(form.TabPage3, form.TabControl.SelectedTab)
                 Assert.Equal(0, form.dgReceivingData.Rows.Count)
+                form.txtPaidMoney.Text = "H"
+                form.txtDataStartLine.Text = "3000000000"
+                form.TabControl.SelectedTab = form.TabPage1
+                form.btnDataRead.PerformClick()
+                Assert.Contains("Int32", Messages.Last())
+                Assert.False(form.btnAllBankFormatOutput.Enabled)
             End Sub)
         Finish(form)
     End Sub

@@ -247,7 +247,7 @@ Public Class Worksheet
         End Get
     End Property
 
-    Friend ReadOnly Property Cells As Range
+    Public ReadOnly Property Cells As Range
         Get
             Return New Range(Me, 1, 1, MAX_ROW, MAX_COLUMN)
         End Get
