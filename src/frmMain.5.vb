@@ -93,14 +93,13 @@ Partial Public Class frmMain
                     xlBook = xlBooks.Open(filePathStr)
                 Catch ex As Exception
                     ' A wrong password is recognised only by the start of Excel's Japanese message
-                    ' text. Any other open failure is logged and shown with Excel's message. The new
-                    ' instance is shown, so that it is not left running hidden.
+                    ' text. Any other open failure is rethrown, so the outer Catch logs and shows it.
+                    ' The new instance is shown, so that it is not left running hidden.
                     xlApp.Visible = True
                     If ex.Message.StartsWith("入力したパスワードは間違っています") Then
                         MessageBox.Show(Me, "パスワードが間違っています。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
-                        clsWriteLog.WriteLog("frmMain.btnDataRead_Click", ex)
-                        MessageBox.Show(Me, String.Format("エラー！！" & vbCrLf & "{0}", ex.Message), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Throw
                     End If
                     Exit Sub
                 End Try
