@@ -67,16 +67,6 @@ Public Class clsConstantUtil
     End Class
 
     ''' <summary>
-    ''' データ読込で受け付ける受取人の預金種目コード（値は accountItemTo）
-    ''' </summary>
-    Public Class accountItemsToInt
-        Public Const ToriatuKozaGinko As Integer = accountItemTo.普通預金
-        Public Const ToriatuKozaYuutyo As Integer = accountItemTo.当座預金
-        Public Const ToriatuKozaShinkin As Integer = accountItemTo.貯蓄預金
-        Public Const ToriatuKozaShokoren As Integer = accountItemTo.その他
-    End Class
-
-    ''' <summary>
     ''' 種別コードと受取人名の文字チェックの関係（総合振込）
     ''' </summary>
     Public Enum relationExportClassToReceivingBank

@@ -30,10 +30,10 @@ Public Class clsOutputZenginFormat
             '（トレーラレコード）作成
             Dim trailerRecord As String = createTrailerRecord(crlfFlg, trailerFlg, iTotalCount, iTotalMoney)
             '（エンドレコード）作成
-            Dim endRecrd As String = createEndRecord(crlfFlg)
+            Dim endRecord As String = createEndRecord(crlfFlg)
 
             '全行を結合する
-            zenginRecord = headerRecord & dataRecord & trailerRecord & endRecrd
+            zenginRecord = headerRecord & dataRecord & trailerRecord & endRecord
 
             'EOF付与
             If (eofFlg) Then

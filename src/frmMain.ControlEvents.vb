@@ -203,7 +203,7 @@ Partial Public Class frmMain
                 e.Handled = True
             End If
         Catch ex As Exception
-            clsWriteLog.WriteLog("frmMain.txtPaidRequestCode_KeyPress", ex)
+            clsWriteLog.WriteLog("frmMain.txtDataStartLine_KeyPress", ex)
             MessageBox.Show(Me, String.Format("エラー！！" & vbCrLf & "{0}", ex.Message), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

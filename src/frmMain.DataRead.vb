@@ -53,22 +53,22 @@ Partial Public Class frmMain
 
             '別Excel.exeで開かれていれば操作対象を変更する
             If blnIsFileOpen = False Then
-                Dim xlAppOysd As Excel.Application     'Excel操作アプリケーション
+                Dim xlAppRunning As Excel.Application     'Excel操作アプリケーション
                 Dim targetXlBook = CType(Nothing, Excel.Workbook)
 
                 ' GetObject returns one running Excel instance, and only its workbooks are
                 ' searched. If the file is not found there, it is opened in a new instance below.
-                xlAppOysd = CType(GetObject(Nothing, "Excel.Application"), Excel.Application)
-                Dim xlBooksOysd = xlAppOysd.Workbooks
-                For Each targetXlBook In xlBooksOysd
+                xlAppRunning = CType(GetObject(Nothing, "Excel.Application"), Excel.Application)
+                Dim xlBooksRunning = xlAppRunning.Workbooks
+                For Each targetXlBook In xlBooksRunning
                     If targetXlBook.FullName = Me.lblExcelFilePathView.Text Then
                         '最後にいつアクセスしたかしらべずに操作対象を入れ替えているが問題があるか？＝＞とくになし
                         releaseComObject(targetXlBook)
-                        releaseComObject(xlBooksOysd)
-                        releaseComObject(xlAppOysd)
+                        releaseComObject(xlBooksRunning)
+                        releaseComObject(xlAppRunning)
                         targetXlBook = Nothing
-                        xlBooksOysd = Nothing
-                        xlAppOysd = Nothing
+                        xlBooksRunning = Nothing
+                        xlAppRunning = Nothing
                         blnIsFileOpen = True
 
                         xlBook = CType(GetObject(Me.lblExcelFilePathView.Text), Excel.Workbook)
@@ -108,29 +108,29 @@ Partial Public Class frmMain
                 xlSheets = xlBook.Worksheets
             End If
 
-            Dim totalNumberOfRecord As Integer
+            Dim sheetIndex As Integer
             Dim isErrorFind As Boolean = False
 
             If Me.cmbWorksheet.SelectedIndex = -1 Then
-                totalNumberOfRecord = 0
+                sheetIndex = 0
             Else
-                totalNumberOfRecord = Me.cmbWorksheet.SelectedIndex
+                sheetIndex = Me.cmbWorksheet.SelectedIndex
             End If
             ' Worksheets is 1-based and the combo index is 0-based, hence the +1. With nothing
             ' selected, the first sheet is read.
-            xlSheet = DirectCast(xlSheets(totalNumberOfRecord + 1), Excel.Worksheet)
+            xlSheet = DirectCast(xlSheets(sheetIndex + 1), Excel.Worksheet)
             xlSheet.Activate()
 
             ' The sheet list is filled only on the first read, while nothing is selected. Later
             ' reads reuse the existing list and selection.
             If Me.cmbWorksheet.SelectedIndex = -1 Then
                 Me.cmbWorksheet.Items.Clear()
-                Dim newDictionary As New Dictionary(Of Integer, String)()
-                For totalNumberOfRecord = 1 To xlSheets.Count
-                    Dim wsheet As Excel.Worksheet = DirectCast(xlSheets(totalNumberOfRecord), Excel.Worksheet)
-                    newDictionary.Add(totalNumberOfRecord, wsheet.Name)
+                Dim sheetNames As New Dictionary(Of Integer, String)()
+                For sheetIndex = 1 To xlSheets.Count
+                    Dim wsheet As Excel.Worksheet = DirectCast(xlSheets(sheetIndex), Excel.Worksheet)
+                    sheetNames.Add(sheetIndex, wsheet.Name)
                 Next
-                For Each p In newDictionary
+                For Each p In sheetNames
                     Me.cmbWorksheet.Items.Add(p)
                 Next p
                 Me.cmbWorksheet.ValueMember = "Key"
@@ -163,7 +163,7 @@ Partial Public Class frmMain
             employeeNumber = convertA1toR1C1(employeeNumber)
             belongCode = convertA1toR1C1(belongCode)
 
-            Dim isFindInvalildData As Boolean = False
+            Dim isFindInvalidData As Boolean = False
             Dim totalCount As Integer = 0
             Dim totalMoney As Long = 0
             Dim receivingData = New clsConstantUtil.receivingData()
@@ -343,14 +343,14 @@ Partial Public Class frmMain
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(3).Style.BackColor = errorColor
                     End If
-                    ' Only the four accountItemsToInt values listed here are accepted.
+                    ' Only the four ACCOUNT_ITEM values listed here are accepted.
                     If (String.IsNullOrEmpty(receivingData.strAccountItem)) Then                '科目が定義外の場合も処理中にチェックされているはず
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(5).Style.BackColor = errorColor
-                    ElseIf ((receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.accountItemsToInt.ToriatuKozaGinko)) And
-                            (receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.accountItemsToInt.ToriatuKozaYuutyo)) And
-                            (receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.accountItemsToInt.ToriatuKozaShinkin)) And
-                            (receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.accountItemsToInt.ToriatuKozaShokoren))) Then
+                    ElseIf ((receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.SAVINGS_ACCOUNT)) And
+                            (receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.CURRENT_ACCOUNT)) And
+                            (receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.DEPOSITS)) And
+                            (receivingData.strAccountItem <> Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.OTHER))) Then
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(5).Style.BackColor = errorColor
                     End If
@@ -419,7 +419,7 @@ Partial Public Class frmMain
                     Me.receivingDataList.Add(receivingData)
 
                     If receivingData.isErrorFlg = True Then     '給振エラーフラグ
-                        isFindInvalildData = True
+                        isFindInvalidData = True
                         Me.dgReceivingData.Rows(lastRowIndex).HeaderCell.Style.BackColor = errorColor
                     End If
                 Next
@@ -452,7 +452,7 @@ Partial Public Class frmMain
             Dim retdialogresult As DialogResult
             ' The user decides whether flagged rows block export. Answering No disables both
             ' export buttons until the next read.
-            If isFindInvalildData = True AndAlso isErrorFind = False Then
+            If isFindInvalidData = True AndAlso isErrorFind = False Then
                 retdialogresult = MessageBox.Show(Me, "Excelファイルに不正なデータがあります。" & vbCrLf & "エラー行を無視して続行しますか？", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             End If
 

@@ -314,7 +314,7 @@ Partial Public Class frmMain
             dgReceivingData.Rows.Clear()
             lblTotalCountView.Text = Convert.ToString(0)
             lblTotalMoneyView.Text = Convert.ToString(0)
-            Dim countFlg As Boolean = True
+            Dim bookReadyFlg As Boolean = True
             If Not openFlag Then
                 '指定のエクセルファイルをオープン
                 If xlApp Is Nothing Then
@@ -324,13 +324,13 @@ Partial Public Class frmMain
                 xlBooks = xlApp.Workbooks
                 Try
                     xlBook = xlBooks.Open(strExcelFile)
-                    ' Jumping past the next assignment is harmless, because countFlg is already
+                    ' Jumping past the next assignment is harmless, because bookReadyFlg is already
                     ' True on this path.
                     GoTo success1
                 Catch ex As Exception
                     ' The wrong-password case is recognised only by the start of the exception
                     ' message. Every other open failure is logged and shown with its message. Both
-                    ' clear countFlg, so the sheet list is not rebuilt.
+                    ' clear bookReadyFlg, so the sheet list is not rebuilt.
                     If callOrigin = "1" Then
                         '初期処理画面が表示されている場合は閉じる
                         frmSplashScreen.Invoke(New delegateCloseSplash(AddressOf frmSplashScreen.Close))
@@ -342,13 +342,13 @@ Partial Public Class frmMain
                         clsWriteLog.WriteLog("frmMain." & System.Reflection.MethodBase.GetCurrentMethod.Name, ex)
                         MessageBox.Show(Me, String.Format("エラー！！" & vbCrLf & "{0}", ex.Message), Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
-                    countFlg = False
+                    bookReadyFlg = False
                     GoTo success1
                 End Try
             End If
-            countFlg = True
+            bookReadyFlg = True
 success1:
-            If countFlg Then
+            If bookReadyFlg Then
                 '最終更新のシートをセット
                 xlSheets = xlBook.Worksheets
                 If prevIndex = 0 Then
@@ -362,7 +362,7 @@ success1:
             End If
             'ファイルパスをセット
             lblExcelFilePathView.Text = strExcelFile
-            If countFlg Then
+            If bookReadyFlg Then
                 'コンボボックスへのセット
                 cmbWorksheet.Items.Clear()
                 ' Keys are 1-based sheet indexes, matching Worksheets(idx).
@@ -505,7 +505,7 @@ success1:
         '有償版
         Me.Text = "必札！振込人 [有償版]"
         registLbl.Text = "認証済みです。"
-        Dim seletedIdx As Integer = cmbClass.SelectedIndex
+        Dim selectedIdx As Integer = cmbClass.SelectedIndex
         Dim list As New Dictionary(Of Integer, String)
         ' GetNames and GetValues list members in the same order, so strArray(idx) is the name of
         ' the current value. Dictionary.Add throws if paidClass contains two members with the same
@@ -525,7 +525,7 @@ success1:
         cmbClass.ValueMember = "Key"
         cmbClass.DisplayMember = "Value"
         ' Restores the previous selection, so the rebuilt list must have at least that many items.
-        cmbClass.SelectedIndex = seletedIdx
+        cmbClass.SelectedIndex = selectedIdx
 
         btnTabAdd.Visible = True
         ' This needs at least one settings tab to exist.

@@ -99,8 +99,8 @@ Partial Public Class frmMain
             Dim rot As IRunningObjectTable = Nothing
             ' The reserved first argument must be 0. A nonzero HRESULT or a null table skips the
             ' scan, and the result is an empty list.
-            Dim freeReult As Int32 = GetRunningObjectTable(0, rot)
-            If freeReult = 0 AndAlso Not rot Is Nothing Then
+            Dim hResult As Int32 = GetRunningObjectTable(0, rot)
+            If hResult = 0 AndAlso Not rot Is Nothing Then
                 Dim ctx As IBindCtx = Nothing
                 ' GetDisplayName needs a bind context, so one is created once and reused for every
                 ' moniker.
