@@ -40,9 +40,7 @@ Public Class clsOutputPaidRequest
     Public Sub outputPaidRequest(ByVal paidRequest As clsConstantUtil.paidRequest, ByVal receivingDataList As List(Of clsConstantUtil.receivingData))
         Try
             '使わないレコードを除外する
-            Dim tmpReceivingDataList = receivingDataList
-            receivingDataList = New List(Of clsConstantUtil.receivingData)
-            receivingDataList = exclusionErrorLine(tmpReceivingDataList)
+            receivingDataList = exclusionErrorLine(receivingDataList)
 
             ' This is a relative path, so the PDF goes to the current working directory, and
             ' FileMode.Create overwrites the previous form each time.
@@ -51,8 +49,6 @@ Public Class clsOutputPaidRequest
             '作成したPDFを開く
             Dim psInfo As New System.Diagnostics.ProcessStartInfo()
             Dim pdfProcess As New System.Diagnostics.Process()
-            Dim msg As String
-
             psInfo.CreateNoWindow = False
             psInfo.WindowStyle = System.Diagnostics.ProcessWindowStyle.Normal
             ' Starting the PDF by file name hands it to whatever application is associated with
@@ -63,8 +59,7 @@ Public Class clsOutputPaidRequest
 
             ' Process.Start returns False when no new process was started.
             If pdfProcess.Start() = False Then
-                msg = "起動に失敗しました。"
-                MessageBox.Show(msg, "エラー", MessageBoxButtons.OK)
+                MessageBox.Show("起動に失敗しました。", "エラー", MessageBoxButtons.OK)
             End If
         Catch ex As System.ComponentModel.Win32Exception
             clsWriteLog.WriteLog("clsOutputPaidRequest.outputPaidRequest")

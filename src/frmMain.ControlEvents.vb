@@ -46,14 +46,14 @@ Partial Public Class frmMain
             End If
             Dim tabpageName As String = tbPaidRequestInfo.TabCount + 1
             ' With 3 tabs the new caption is "依頼人情報４", the number in full-width digits.
-            Dim newPage As New TabPage("依頼人情報" & StrConv(tabpageName.ToString, VbStrConv.Wide))
+            Dim newPage As New TabPage("依頼人情報" & StrConv(tabpageName, VbStrConv.Wide))
             Dim tabUserControl As New ucTabPageSetting()
             ' The count is read before the page is added, so it gives the zero-based position of
             ' the new tab. With 3 tabs, the name ends in 3 and Index is 3.
             newPage.Name = "tpPaidRequestInfo_" & tbPaidRequestInfo.TabCount.ToString
             tabUserControl.Name = "UcTabPage" & tbPaidRequestInfo.TabCount.ToString
             tabUserControl.Index = tbPaidRequestInfo.TabCount
-            tabUserControl.txtTabPageName.Text = "依頼人情報" & StrConv(tabpageName.ToString, VbStrConv.Wide)
+            tabUserControl.txtTabPageName.Text = "依頼人情報" & StrConv(tabpageName, VbStrConv.Wide)
 
             ' The list is kept in step with the tab pages, so an Index is the same position in
             ' both.

@@ -54,7 +54,7 @@ Partial Public Class frmMain
             '別Excel.exeで開かれていれば操作対象を変更する
             If blnIsFileOpen = False Then
                 Dim xlAppRunning As Excel.Application     'Excel操作アプリケーション
-                Dim targetXlBook = CType(Nothing, Excel.Workbook)
+                Dim targetXlBook As Excel.Workbook = Nothing
 
                 ' GetObject returns one running Excel instance, and only its workbooks are
                 ' searched. If the file is not found there, it is opened in a new instance below.
@@ -76,7 +76,6 @@ Partial Public Class frmMain
                         xlBooks = xlApp.Workbooks
                         xlSheets = xlBook.Worksheets
                         xlSheet = xlBook.ActiveSheet
-                        Dim xlSelectedSheetIndex As Integer = xlSheet.Index
 
                         Exit For
                     End If
@@ -87,10 +86,9 @@ Partial Public Class frmMain
                 ' The new instance stays hidden until xlApp.Visible is set after reading.
                 xlApp = New Excel.ApplicationClass     'Excel操作アプリケーション 
                 xlBooks = xlApp.Workbooks
-                Dim filePathStr As String = Me.lblExcelFilePathView.Text
 
                 Try
-                    xlBook = xlBooks.Open(filePathStr)
+                    xlBook = xlBooks.Open(Me.lblExcelFilePathView.Text)
                 Catch ex As Exception
                     ' A wrong password is recognised only by the start of Excel's Japanese message
                     ' text. Any other open failure is rethrown, so the outer Catch logs and shows it.

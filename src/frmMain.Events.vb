@@ -143,7 +143,7 @@ Partial Public Class frmMain
 
         Try
             ' SelectionRange.Start is taken, so only the first day of a range selection counts.
-            Dim dtSelectedDate As DateTime = Convert.ToDateTime(calMatchDate.SelectionRange.Start)
+            Dim dtSelectedDate As DateTime = calMatchDate.SelectionRange.Start
 
             lblMatchDateView.Text = dtSelectedDate.ToString("yyyy") & "/" & dtSelectedDate.ToString("MM") & "/" & dtSelectedDate.ToString("dd")
             ' The calendar hides after a pick. btnCalView shows it again.
@@ -167,8 +167,6 @@ Partial Public Class frmMain
     Private Sub frmMain_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Try
-            Dim i As Integer = Me.TabControl.SelectedIndex
-
             ' Closing asks when either group of settings is unsaved. Answering No cancels the
             ' close.
             If isPaidRequestSettingSaved(-1) = False OrElse isExcelSettingSaved = False Then
@@ -298,9 +296,8 @@ Partial Public Class frmMain
 
             Dim output As New clsOutputZenginFormat
 
-            ' result is compared with True below. Any other value ends the handler without a
-            ' message.
-            Dim result As Object = output.outputZenginFormat(paidRequest, receivingDataList, paidRequest.blEOF, paidRequest.blNewLine, paidRequest.blZeroFill)
+            ' False means the save dialog was cancelled, which ends the handler without a message.
+            Dim result As Boolean = output.outputZenginFormat(paidRequest, receivingDataList, paidRequest.blEOF, paidRequest.blNewLine, paidRequest.blZeroFill)
 
             ' The class is stored after every output call that returns, whatever its result. If
             ' the output throws, nothing is stored.

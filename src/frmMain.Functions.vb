@@ -482,12 +482,12 @@ success1:
     ''' <summary>
     ''' 認証
     ''' </summary>
-    Private Function checkRegist(ByVal serialNo As String) As Object
+    Private Function checkRegist(ByVal serialNo As String) As Boolean
         If String.IsNullOrEmpty(serialNo) Then
             Return False
         End If
         ' The serial is passed through code before the list lookup. Success sets payAuth, which
-        ' initAuth reads. The Boolean result is returned boxed as Object.
+        ' initAuth reads.
         If SERIAL_NO_LIST.Contains(code(serialNo)) Then
             payAuth = True
             Return True
@@ -604,9 +604,8 @@ success1:
         ' The tooltip is set only when the label is at least as wide as its panel, that is, when
         ' the path may be cut off.
         If lblExcelFilePathView.Width >= pnlExcelFilePath.Width Then
-            Dim filePath As String = lblExcelFilePathView.Text
             'laben.toolTip1にフルパス設定
-            ToolTip1.SetToolTip(lblExcelFilePathView, filePath)
+            ToolTip1.SetToolTip(lblExcelFilePathView, lblExcelFilePathView.Text)
         Else
             ToolTip1.SetToolTip(lblExcelFilePathView, String.Empty)
         End If
@@ -630,7 +629,7 @@ success1:
         End If
     End Sub
 
-    Private Function validationPaidRequestInfo(ByVal idx As Integer)
+    Private Function validationPaidRequestInfo(ByVal idx As Integer) As Boolean
         '振込依頼書に必要な情報が未設定である場合
         For Each ctrl As Control In lstPaidMainUcInstances.Item(idx).Controls
             If TypeOf ctrl Is Label AndAlso DirectCast(ctrl, Label).Text = String.Empty _

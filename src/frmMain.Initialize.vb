@@ -228,7 +228,7 @@ Partial Public Class frmMain
                         Exit Do
                     End If
                 Else
-                    sectionName = String.Concat("PAID_REQUEST")
+                    sectionName = "PAID_REQUEST"
                     titleName = clsIniUtil.GetIni(sectionName, "PAID_REQUEST_TITLE", String.Empty, "zengin.ini")
                     If titleName.Equals(String.Empty) Then
                         titleName = "依頼人情報" & StrConv((idx + 1).ToString, VbStrConv.Wide)
