@@ -67,13 +67,6 @@ Public Class clsConstantUtil
     End Class
 
     ''' <summary>
-    ''' 種別コードと受取人名の文字チェックの関係（総合振込）
-    ''' </summary>
-    Public Enum relationExportClassToReceivingBank
-        AllBank = 21
-    End Enum
-
-    ''' <summary>
     ''' Remitter settings for the header record. Being a Structure, it is copied on assignment and
     ''' when passed ByVal, so changes made to a copy do not reach the original.
     ''' </summary>

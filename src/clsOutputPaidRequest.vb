@@ -87,7 +87,7 @@ Public Class clsOutputPaidRequest
             ' Rounds the row count up to pages of 20, with a minimum of one page. For example, 0
             ' rows gives trunc(-0.005)+1 = 1, 20 gives trunc(0.995)+1 = 1, and 21 gives
             ' trunc(1.045)+1 = 2.
-            Dim maxPage As Integer = CInt(Math.Truncate((receivingDataList.Count - 0.1) / 20) + 1) '1ページに書き込める行数(20)で切り上げする(0-0.9=-0.1行の時、0.9行のとき補正)
+            Dim maxPage As Integer = CInt(Math.Truncate((receivingDataList.Count - 0.1) / clsConstantUtil.PDF_DISP_COUNT) + 1) '1ページに書き込める行数(20)で切り上げする(0-0.9=-0.1行の時、0.9行のとき補正)
             Dim loopStartIndex As Integer = 0
             Dim loopEndIndex As Integer = 0
             Dim isLastPageFlg As Boolean = False
@@ -102,8 +102,8 @@ Public Class clsOutputPaidRequest
             For i As Integer = 1 To maxPage
                 ' On page 2 with 25 rows, start is 20 and end becomes 24. When end is not clamped
                 ' (for example 20 on page 1), the body loop still stops after 20 rows.
-                loopStartIndex = i * 20 - 20
-                loopEndIndex = i * 20
+                loopStartIndex = i * clsConstantUtil.PDF_DISP_COUNT - clsConstantUtil.PDF_DISP_COUNT
+                loopEndIndex = i * clsConstantUtil.PDF_DISP_COUNT
                 If loopEndIndex > receivingDataList.Count Then
                     ' With an empty list this becomes -1, so the body writes no rows but still
                     ' prints zero totals.
@@ -149,9 +149,9 @@ Public Class clsOutputPaidRequest
         Try
             '振込依頼種別設定
             Dim requestClass As String
-            If (paidRequest.strClass = 11) Then
+            If (paidRequest.strClass = clsConstantUtil.paidClass.給与振込) Then
                 requestClass = "給与"
-            ElseIf (paidRequest.strClass = 12) Then
+            ElseIf (paidRequest.strClass = clsConstantUtil.paidClass.賞与振込) Then
                 requestClass = "賞与"
             Else
                 requestClass = "総合"
@@ -195,9 +195,9 @@ Public Class clsOutputPaidRequest
             cell1.BorderColor = BaseColor.WHITE
             table.AddCell(cell1)
 
-            If (paidRequest.strClass = 11) Then
+            If (paidRequest.strClass = clsConstantUtil.paidClass.給与振込) Then
                 requestClass = "給与振込"
-            ElseIf (paidRequest.strClass = 12) Then
+            ElseIf (paidRequest.strClass = clsConstantUtil.paidClass.賞与振込) Then
                 requestClass = "賞与振込"
             Else
                 requestClass = "総合振込"
@@ -212,7 +212,7 @@ Public Class clsOutputPaidRequest
             cell3.BorderColor = BaseColor.WHITE
             table.AddCell(cell3)
 
-            Dim cell4 As New PdfPCell(New Paragraph("委託者コード：" & clsTextUtil.AddZero(paidRequest.strPaidRequestCode, 10), font_normal))
+            Dim cell4 As New PdfPCell(New Paragraph("委託者コード：" & clsTextUtil.AddZero(paidRequest.strPaidRequestCode, clsConstantUtil.PAID_REQUEST_CODE_LENGTH), font_normal))
             cell4.HorizontalAlignment = Element.ALIGN_LEFT
             cell4.BorderColor = BaseColor.WHITE
             table.AddCell(cell4)
@@ -229,12 +229,12 @@ Public Class clsOutputPaidRequest
 
             Dim kouza As String
             ' Only 2 prints as checking; every other value prints as ordinary savings.
-            If (paidRequest.strAccountItem = 2) Then
+            If (paidRequest.strAccountItem = clsConstantUtil.accountItem.当座預金) Then
                 kouza = "当座預金"
             Else
                 kouza = "普通預金"
             End If
-            Dim cell7 As New PdfPCell(New Paragraph("契約口座：" & kouza & " " & clsTextUtil.AddZero(paidRequest.strBankAccountNumber, 7), font_normal))
+            Dim cell7 As New PdfPCell(New Paragraph("契約口座：" & kouza & " " & clsTextUtil.AddZero(paidRequest.strBankAccountNumber, clsConstantUtil.BANK_ACCOUNT_NUMBER_LENGTH), font_normal))
             cell7.HorizontalAlignment = Element.ALIGN_LEFT
             cell7.BorderColor = BaseColor.WHITE
             table.AddCell(cell7)
@@ -300,7 +300,7 @@ Public Class clsOutputPaidRequest
             Dim nameHeaderText As String
             ' Class 21 labels the name column as the payee; every other class labels it as the
             ' account holder.
-            If (paidRequest.strClass = 21) Then
+            If (paidRequest.strClass = clsConstantUtil.paidClass.総合振込) Then
                 nameHeaderText = "振込先名"
             Else
                 nameHeaderText = "預金者名"
@@ -323,16 +323,16 @@ Public Class clsOutputPaidRequest
             Dim cell18 As New PdfPCell()
 
             ' The loop always spans 20 slots. The endPosition check skips slots past the data.
-            For i As Integer = startPosition To startPosition + 19
+            For i As Integer = startPosition To startPosition + clsConstantUtil.PDF_DISP_COUNT - 1
                 If (i <= endPosition) Then
                     Dim kouzaSyumoku As String
-                    If (receivingDataList(i).strAccountItem = "1") Then
+                    If (receivingDataList(i).strAccountItem = Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.SAVINGS_ACCOUNT)) Then
                         kouzaSyumoku = "普通預金"
-                    ElseIf (receivingDataList(i).strAccountItem = "2") Then
+                    ElseIf (receivingDataList(i).strAccountItem = Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.CURRENT_ACCOUNT)) Then
                         kouzaSyumoku = "当座預金"
-                    ElseIf (receivingDataList(i).strAccountItem = "4") Then
+                    ElseIf (receivingDataList(i).strAccountItem = Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.DEPOSITS)) Then
                         kouzaSyumoku = "貯蓄預金"
-                    ElseIf (receivingDataList(i).strAccountItem = "9") Then
+                    ElseIf (receivingDataList(i).strAccountItem = Convert.ToString(clsConstantUtil.ACCOUNT_ITEM.OTHER)) Then
                         kouzaSyumoku = "その他"
                     End If
 

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports System.Windows.Forms
+Imports zengin.clsConstantUtil
 
 ''' <summary>
 ''' Builds the fixed-length transfer data file from a header record, one data record per row without
@@ -64,42 +65,42 @@ Public Class clsOutputZenginFormat
             Dim headerRecord As String
 
             'ユーザー情報
-            userHeadArea = clsTextUtil.AddSpace("", 17)
+            userHeadArea = clsTextUtil.AddSpace("", DUMMY_HEADER_LENGTH)
 
             'データ区分
-            headerRecord = "1"
+            headerRecord = DATA_DIVISION_HEADER
 
             '種別
             headerRecord += paidRequest.strClass
 
             'コード区分
-            headerRecord += "0"
+            headerRecord += CODE_DIVISION_JIS
 
             '委託者コード
-            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strPaidRequestCode), 10)
+            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strPaidRequestCode), PAID_REQUEST_CODE_LENGTH)
 
             '委託者名（カナ）
-            headerRecord += clsTextUtil.AddSpace(paidRequest.strPaidRequestNameKana, 40)
+            headerRecord += clsTextUtil.AddSpace(paidRequest.strPaidRequestNameKana, PAID_REQUEST_NAME_KANA_LENGTH)
 
             '振込指定日
             headerRecord += Convert.ToDateTime(paidRequest.strMatchDateView).ToString("MMdd")
 
             '仕向銀行情報
             '仕向銀行コード
-            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strSendingBankCode), 4)
+            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strSendingBankCode), SENDING_BANK_CODE_LENGTH)
             '仕向銀行名（カナ）
-            headerRecord += clsTextUtil.AddSpace(paidRequest.strSendingBankNameKana, 15)
+            headerRecord += clsTextUtil.AddSpace(paidRequest.strSendingBankNameKana, SENDING_BANK_NAME_KANA_LENGTH)
             '仕向支店情報
             '仕向支店コード
-            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strSendingBranchCode), 3)
+            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strSendingBranchCode), SENDING_BRANCH_CODE_LENGTH)
             '仕向支店名
-            headerRecord += clsTextUtil.AddSpace(paidRequest.strSendingBranchnameKana, 15)
+            headerRecord += clsTextUtil.AddSpace(paidRequest.strSendingBranchnameKana, SENDING_BRANCH_NAME_KANA_LENGTH)
 
             '口座種目
             headerRecord += paidRequest.strAccountItem
 
             '口座番号
-            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strBankAccountNumber), 7)
+            headerRecord += clsTextUtil.AddZero(Long.Parse(paidRequest.strBankAccountNumber), BANK_ACCOUNT_NUMBER_LENGTH)
 
             '上記のユーザーが定義できる欄も含め、1レコードあたり120byteに必要な に空白
             headerRecord += userHeadArea
@@ -134,11 +135,11 @@ Public Class clsOutputZenginFormat
             userDataArea = ""
             ' This area must stay 9 characters to keep the record at 120. For class 21 with a
             ' division other than 0, the division is written followed by 8 spaces.
-            If paidRequest.strClass = 21 And paidRequest.strDivision <> 0 Then
+            If paidRequest.strClass = paidClass.総合振込 And paidRequest.strDivision <> paidDivision.指定なし Then
                 userDataArea += paidRequest.strDivision
                 userDataArea += clsTextUtil.AddSpace("", 8)
             Else
-                userDataArea = clsTextUtil.AddSpace("", 9)
+                userDataArea = clsTextUtil.AddSpace("", DUMMY_DATA_LENGTH)
             End If
 
             For iLoopCount As Integer = 0 To receivingData.Count - 1
@@ -150,41 +151,41 @@ Public Class clsOutputZenginFormat
                     Dim dataRecordLine As String = ""
 
                     'データ区分
-                    dataRecordLine = "2"
+                    dataRecordLine = DATA_DIVISION_DATA
 
                     '受取人情報
                     '受取人銀行コード
-                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strReceivingBankCode), 4)
+                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strReceivingBankCode), RECEIVING_BANK_CODE_LENGTH)
                     '受取人銀行名（カナ）
-                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strReceivingBankName, 15)
+                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strReceivingBankName, RECEIVING_BANK_NAME_LENGTH)
                     '受取人支店コード
-                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strReceivingBranchCode), 3)
+                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strReceivingBranchCode), RECEIVING_BRANCH_CODE_LENGTH)
                     '受取人支店名（カナ）
-                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strReceivingBranchName, 15)
+                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strReceivingBranchName, RECEIVING_BRANCH_NAME_LENGTH)
 
                     '手形交換所番号
-                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strBillExchangeNumber, 4)
+                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strBillExchangeNumber, BILL_EXCHANGE_NUMBER_LENGTH)
 
                     '口座種目
                     dataRecordLine += receivingData(iLoopCount).strAccountItem
 
                     '口座番号
-                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strBankAccountNumber), 7)
+                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strBankAccountNumber), BANK_ACCOUNT_NUMBER_COLUMN_LENGTH)
 
                     '振込先預金者名（カナ）
-                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strReceivingName, 30)
+                    dataRecordLine += clsTextUtil.AddSpace(receivingData(iLoopCount).strReceivingName, RECEIVING_NAME_LENGTH)
 
                     '振込金額
-                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strPaidMoney), 10)
+                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strPaidMoney), PAID_MONEY_LENGTH)
 
                     '新規コード
                     dataRecordLine += receivingData(iLoopCount).strNewCode
 
                     '顧客コード１
-                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strEmployeeNumber), 10)
+                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strEmployeeNumber), EMPLOYEE_NUMBER_LENGTH)
 
                     '顧客コード２
-                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strBelongCode), 10)
+                    dataRecordLine += clsTextUtil.AddZero(Long.Parse(receivingData(iLoopCount).strBelongCode), BELONG_CODE_LENGTH)
 
                     '上記のユーザーが定義できる欄も含め、1レコードあたり120byteに必要な分の空白
                     dataRecordLine += userDataArea
@@ -230,19 +231,19 @@ Public Class clsOutputZenginFormat
             ' The 36-character contract area is zero-filled or blank depending on trailerFlg.
             ' Together with 1+6+12+65 it gives 120.
             If trailerFlg Then
-                tmpUserContract = clsTextUtil.AddZero(0, 36)
+                tmpUserContract = clsTextUtil.AddZero(0, DUMMY_TRAILER_ZERO_LENGTH)
             Else
-                tmpUserContract = clsTextUtil.AddSpace("", 36)
+                tmpUserContract = clsTextUtil.AddSpace("", DUMMY_TRAILER_ZERO_LENGTH)
             End If
 
-            Dim userFooterArea = clsTextUtil.AddSpace("", 65)
+            Dim userFooterArea = clsTextUtil.AddSpace("", DUMMY_TRAILER_SPACE_LENGTH)
 
             '1レコード<レコード最後にCRLF>
-            zenginTrailer = "8"
+            zenginTrailer = DATA_DIVISION_TRAILER
             '合計件数
-            zenginTrailer += clsTextUtil.AddZero(iTotalCount, 6)
+            zenginTrailer += clsTextUtil.AddZero(iTotalCount, TOTAL_COUNT_LENGTH)
             '合計金額
-            zenginTrailer += clsTextUtil.AddZero(iTotalMoney, 12)
+            zenginTrailer += clsTextUtil.AddZero(iTotalMoney, TOTAL_MONEY_LENGTH)
             '契約者取決め
             zenginTrailer += tmpUserContract
             'ダミー
@@ -269,9 +270,9 @@ Public Class clsOutputZenginFormat
         Try
             Dim endRecord As String
             'userEndArea
-            Dim userEndArea = clsTextUtil.AddSpace("", 119)
+            Dim userEndArea = clsTextUtil.AddSpace("", DUMMY_END_LENGTH)
             '終レコード
-            endRecord = "9"
+            endRecord = DATA_DIVISION_END
             'ダミー
             endRecord += userEndArea
             '最終行も、CRLFでしめる事が仕様書に書いている

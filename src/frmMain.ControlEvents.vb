@@ -40,7 +40,7 @@ Partial Public Class frmMain
                 Return
             End If
             ' No more than 20 remitter profiles are allowed.
-            If tbPaidRequestInfo.TabCount >= 20 Then 'タブが20の時
+            If tbPaidRequestInfo.TabCount >= clsConstantUtil.PAID_REQUEST_MAX Then 'タブが20の時
                 MessageBox.Show(Me, "これ以上追加はできません。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return
             End If
@@ -273,7 +273,7 @@ Partial Public Class frmMain
         Dim selectedItem = CType(cmbClass.SelectedItem, KeyValuePair(Of Integer, String))
         ' Only key 21 enables the division list and limits it to its items. Any other class
         ' disables it and goes back to the first entry.
-        If selectedItem.Key = 21 Then
+        If selectedItem.Key = clsConstantUtil.paidClass.総合振込 Then
             cmbDivision.Enabled = True
             cmbDivision.DropDownStyle = ComboBoxStyle.DropDownList
         Else

@@ -203,27 +203,27 @@ Partial Public Class frmMain
                     receivingData.strReceivingBankCode = StrConv(receivingData.strReceivingBankCode, VbStrConv.Narrow)
                     ' A code longer than four characters is left as it is, so the length check
                     ' below rejects it rather than truncating it.
-                    If receivingData.strReceivingBankCode.Length <= 4 Then
-                        receivingData.strReceivingBankCode = clsTextUtil.AddZero(receivingData.strReceivingBankCode, 4)
+                    If receivingData.strReceivingBankCode.Length <= clsConstantUtil.RECEIVING_BANK_CODE_LENGTH Then
+                        receivingData.strReceivingBankCode = clsTextUtil.AddZero(receivingData.strReceivingBankCode, clsConstantUtil.RECEIVING_BANK_CODE_LENGTH)
                     End If
                     ' The name is converted to uppercase, half-width katakana before the
                     ' character-set check below, so full-width or hiragana input can still pass.
                     ' The result is limited to 15 by substringByLength.
-                    receivingData.strReceivingBankName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingBankName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 15)
+                    receivingData.strReceivingBankName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingBankName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), clsConstantUtil.RECEIVING_BANK_NAME_LENGTH)
                     receivingData.strReceivingBranchCode = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(receivingBranchCode)).Text)
                     receivingData.strReceivingBranchCode = StrConv(receivingData.strReceivingBranchCode, VbStrConv.Narrow)
                     ' Same rule as the bank code, for three characters.
-                    If receivingData.strReceivingBranchCode.Length <= 3 Then
-                        receivingData.strReceivingBranchCode = clsTextUtil.AddZero(receivingData.strReceivingBranchCode, 3)
+                    If receivingData.strReceivingBranchCode.Length <= clsConstantUtil.RECEIVING_BRANCH_CODE_LENGTH Then
+                        receivingData.strReceivingBranchCode = clsTextUtil.AddZero(receivingData.strReceivingBranchCode, clsConstantUtil.RECEIVING_BRANCH_CODE_LENGTH)
                     End If
-                    receivingData.strReceivingBranchName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingBranchName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 15)
+                    receivingData.strReceivingBranchName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingBranchName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), clsConstantUtil.RECEIVING_BRANCH_NAME_LENGTH)
                     ' An empty column setting means the field is not read and stays unset. The
                     ' check further down only validates a non-empty value.
                     If String.IsNullOrEmpty(billExchangeNumber) = False Then
                         receivingData.strBillExchangeNumber = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(billExchangeNumber)).Text)
                         receivingData.strBillExchangeNumber = StrConv(receivingData.strBillExchangeNumber, VbStrConv.Narrow)
-                        If receivingData.strBillExchangeNumber.Length <= 4 Then
-                            receivingData.strBillExchangeNumber = clsTextUtil.AddZero(receivingData.strBillExchangeNumber, 4)
+                        If receivingData.strBillExchangeNumber.Length <= clsConstantUtil.BILL_EXCHANGE_NUMBER_LENGTH Then
+                            receivingData.strBillExchangeNumber = clsTextUtil.AddZero(receivingData.strBillExchangeNumber, clsConstantUtil.BILL_EXCHANGE_NUMBER_LENGTH)
                         End If
                     End If
                     receivingData.strAccountItem = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(accountItem)).Text)
@@ -232,12 +232,12 @@ Partial Public Class frmMain
                     receivingData.strBankAccountNumber = StrConv(receivingData.strBankAccountNumber, VbStrConv.Narrow)
                     ' Same rule for seven characters. A longer account number stays as typed and
                     ' is flagged below.
-                    If receivingData.strBankAccountNumber.Length <= 7 Then
-                        receivingData.strBankAccountNumber = clsTextUtil.AddZero(receivingData.strBankAccountNumber, 7)
+                    If receivingData.strBankAccountNumber.Length <= clsConstantUtil.BANK_ACCOUNT_NUMBER_COLUMN_LENGTH Then
+                        receivingData.strBankAccountNumber = clsTextUtil.AddZero(receivingData.strBankAccountNumber, clsConstantUtil.BANK_ACCOUNT_NUMBER_COLUMN_LENGTH)
                     End If
 
                     ' The receiver name gets the same conversion, with a limit of 30.
-                    receivingData.strReceivingName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), 30)
+                    receivingData.strReceivingName = clsTextUtil.substringByLength(clsTextUtil.StrConv2(StrConv(xlSheet.Cells(i, Convert.ToInt32(receivingName)).Text, VbStrConv.Uppercase Or VbStrConv.Narrow Or VbStrConv.Katakana), clsTextUtil.ChangeType.SmallToLarge), clsConstantUtil.RECEIVING_NAME_LENGTH)
                     receivingData.strPaidMoney = paidMoneyString
                     ' When the column is not set or the cell is blank, the new code defaults to
                     ' "0", which still satisfies the single-digit check below.
@@ -256,30 +256,30 @@ Partial Public Class frmMain
                     If String.IsNullOrEmpty(employeeNumber) = False Then
                         receivingData.strEmployeeNumber = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(employeeNumber)).Text)
                         If String.IsNullOrEmpty(receivingData.strEmployeeNumber) = True Then
-                            receivingData.strEmployeeNumber = clsTextUtil.AddZero("0", 10)
+                            receivingData.strEmployeeNumber = clsTextUtil.AddZero("0", clsConstantUtil.EMPLOYEE_NUMBER_LENGTH)
                         Else
                             receivingData.strEmployeeNumber = StrConv(receivingData.strEmployeeNumber, VbStrConv.Narrow)
-                            If receivingData.strEmployeeNumber.Length <= 10 Then
-                                receivingData.strEmployeeNumber = clsTextUtil.AddZero(receivingData.strEmployeeNumber, 10)
+                            If receivingData.strEmployeeNumber.Length <= clsConstantUtil.EMPLOYEE_NUMBER_LENGTH Then
+                                receivingData.strEmployeeNumber = clsTextUtil.AddZero(receivingData.strEmployeeNumber, clsConstantUtil.EMPLOYEE_NUMBER_LENGTH)
                             End If
                         End If
                     Else
-                        receivingData.strEmployeeNumber = clsTextUtil.AddZero("0", 10)
+                        receivingData.strEmployeeNumber = clsTextUtil.AddZero("0", clsConstantUtil.EMPLOYEE_NUMBER_LENGTH)
                     End If
                     ' The belong code follows the same defaulting and ten-digit rule as the
                     ' employee number.
                     If String.IsNullOrEmpty(belongCode) = False Then
                         receivingData.strBelongCode = clsTextUtil.trimSpace(xlSheet.Cells(i, Convert.ToInt32(belongCode)).Text)
                         If String.IsNullOrEmpty(receivingData.strBelongCode) = True Then
-                            receivingData.strBelongCode = clsTextUtil.AddZero("0", 10)
+                            receivingData.strBelongCode = clsTextUtil.AddZero("0", clsConstantUtil.BELONG_CODE_LENGTH)
                         Else
                             receivingData.strBelongCode = StrConv(receivingData.strBelongCode, VbStrConv.Narrow)
-                            If receivingData.strBelongCode.Length <= 10 Then
-                                receivingData.strBelongCode = clsTextUtil.AddZero(receivingData.strBelongCode, 10)
+                            If receivingData.strBelongCode.Length <= clsConstantUtil.BELONG_CODE_LENGTH Then
+                                receivingData.strBelongCode = clsTextUtil.AddZero(receivingData.strBelongCode, clsConstantUtil.BELONG_CODE_LENGTH)
                             End If
                         End If
                     Else
-                        receivingData.strBelongCode = clsTextUtil.AddZero("0", 10)
+                        receivingData.strBelongCode = clsTextUtil.AddZero("0", clsConstantUtil.BELONG_CODE_LENGTH)
                     End If
 
                     Me.dgReceivingData.Rows.Add()
@@ -316,7 +316,7 @@ Partial Public Class frmMain
                     If (String.IsNullOrEmpty(receivingData.strReceivingBankCode)) Then    '「仕向銀行コード」の半角数字4桁変換でエラーが発生すればAddZeroで空文字を渡しエラーとなっているはず
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(0).Style.BackColor = errorColor
-                    ElseIf (Regex.IsMatch(receivingData.strReceivingBankCode, "^[0-9]+$") = False) Or (receivingData.strReceivingBankCode.Length <> 4) Then
+                    ElseIf (Regex.IsMatch(receivingData.strReceivingBankCode, "^[0-9]+$") = False) Or (receivingData.strReceivingBankCode.Length <> clsConstantUtil.RECEIVING_BANK_CODE_LENGTH) Then
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(0).Style.BackColor = errorColor
                     End If
@@ -330,7 +330,7 @@ Partial Public Class frmMain
                     If (String.IsNullOrEmpty(receivingData.strReceivingBranchCode)) Then    '「仕向支店コード」の半角数字3桁変換でエラーが発生すればAddZeroで空文字を渡しエラーとなっているはず
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(2).Style.BackColor = errorColor
-                    ElseIf (Regex.IsMatch(receivingData.strReceivingBranchCode, "^[0-9]+$") = False) Or (receivingData.strReceivingBranchCode.Length <> 3) Then
+                    ElseIf (Regex.IsMatch(receivingData.strReceivingBranchCode, "^[0-9]+$") = False) Or (receivingData.strReceivingBranchCode.Length <> clsConstantUtil.RECEIVING_BRANCH_CODE_LENGTH) Then
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(2).Style.BackColor = errorColor
                     End If
@@ -355,7 +355,7 @@ Partial Public Class frmMain
                     If (String.IsNullOrEmpty(receivingData.strBankAccountNumber)) Then    '「口座番号」の半角数字7桁変換でエラーが発生すればAddZeroで空文字を渡しエラーとなっているはず
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(6).Style.BackColor = errorColor
-                    ElseIf (Regex.IsMatch(receivingData.strBankAccountNumber, "^[0-9]+$") = False) Or (receivingData.strBankAccountNumber.Length <> 7) Then
+                    ElseIf (Regex.IsMatch(receivingData.strBankAccountNumber, "^[0-9]+$") = False) Or (receivingData.strBankAccountNumber.Length <> clsConstantUtil.BANK_ACCOUNT_NUMBER_COLUMN_LENGTH) Then
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(6).Style.BackColor = errorColor
                     End If
@@ -364,7 +364,7 @@ Partial Public Class frmMain
                     ' printable ASCII plus half-width katakana and punctuation (｡ to ﾟ). Other
                     ' classes accept only the narrower set used for bank and branch names. This
                     ' cast needs a KeyValuePair item selected in cmbClass.
-                    If DirectCast(Me.cmbClass.SelectedItem, KeyValuePair(Of Integer, String)).Key = clsConstantUtil.relationExportClassToReceivingBank.AllBank Then
+                    If DirectCast(Me.cmbClass.SelectedItem, KeyValuePair(Of Integer, String)).Key = clsConstantUtil.paidClass.総合振込 Then
                         patternOfReceivingName = "^[ -~｡-ﾟ]+$"
                     Else
                         patternOfReceivingName = "^[0-9a-zA-Zｱ-ﾝ-ﾞﾟ\s]+$"
@@ -387,7 +387,7 @@ Partial Public Class frmMain
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(8).Style.BackColor = errorColor
                     End If
                     '↓手形交換枚数は未入力である可能かが ある
-                    If (String.IsNullOrEmpty(receivingData.strBillExchangeNumber) = False) AndAlso ((Regex.IsMatch(receivingData.strBillExchangeNumber, "^[0-9]+$") = False) Or (receivingData.strBillExchangeNumber.Length <> 4)) Then
+                    If (String.IsNullOrEmpty(receivingData.strBillExchangeNumber) = False) AndAlso ((Regex.IsMatch(receivingData.strBillExchangeNumber, "^[0-9]+$") = False) Or (receivingData.strBillExchangeNumber.Length <> clsConstantUtil.BILL_EXCHANGE_NUMBER_LENGTH)) Then
                         '「手形交換枚数」の半角数字4桁変換でエラーが発生すればcmpNameで空文字を渡しエラーとなっているはず
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(4).Style.BackColor = errorColor
@@ -396,11 +396,11 @@ Partial Public Class frmMain
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(9).Style.BackColor = errorColor
                     End If
-                    If (String.IsNullOrEmpty(receivingData.strEmployeeNumber) = False) AndAlso ((Regex.IsMatch(receivingData.strEmployeeNumber, "^[0-9]+$") = False) Or (receivingData.strEmployeeNumber.Length <> 10)) Then
+                    If (String.IsNullOrEmpty(receivingData.strEmployeeNumber) = False) AndAlso ((Regex.IsMatch(receivingData.strEmployeeNumber, "^[0-9]+$") = False) Or (receivingData.strEmployeeNumber.Length <> clsConstantUtil.EMPLOYEE_NUMBER_LENGTH)) Then
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(10).Style.BackColor = errorColor
                     End If
-                    If (String.IsNullOrEmpty(receivingData.strBelongCode) = False) AndAlso ((Regex.IsMatch(receivingData.strBelongCode, "^[0-9]+$") = False) Or (receivingData.strBelongCode.Length <> 10)) Then
+                    If (String.IsNullOrEmpty(receivingData.strBelongCode) = False) AndAlso ((Regex.IsMatch(receivingData.strBelongCode, "^[0-9]+$") = False) Or (receivingData.strBelongCode.Length <> clsConstantUtil.BELONG_CODE_LENGTH)) Then
                         receivingData.isErrorFlg = True
                         Me.dgReceivingData.Rows(lastRowIndex).Cells(11).Style.BackColor = errorColor
                     End If

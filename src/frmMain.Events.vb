@@ -60,7 +60,7 @@ Partial Public Class frmMain
             For Each kvp As KeyValuePair(Of Integer, String) In dicPaidClass
                 ' Key 21 is listed only when payAuth is True at the moment the list is built.
                 ' Every other class is always listed.
-                If payAuth = True Or (payAuth = False And kvp.Key <> 21) Then
+                If payAuth = True Or (payAuth = False And kvp.Key <> clsConstantUtil.paidClass.総合振込) Then
                     cmbClass.Items.Add(kvp)
                 End If
             Next

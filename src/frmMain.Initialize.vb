@@ -108,9 +108,9 @@ Partial Public Class frmMain
                         ' first. A non-numeric value throws into the Catch. Only the first
                         ' section's PAID_CLASS sets cmbClass, and an empty value leaves the
                         ' selection unchanged.
-                        If (selectedValue = 12) Then
+                        If (selectedValue = clsConstantUtil.paidClass.賞与振込) Then
                             cmbClass.SelectedIndex = 1
-                        ElseIf (selectedValue = 21) Then
+                        ElseIf (selectedValue = clsConstantUtil.paidClass.総合振込) Then
                             cmbClass.SelectedIndex = 2
                         Else
                             '"選択しない"を選択
@@ -133,13 +133,13 @@ Partial Public Class frmMain
 
                 ' Only the exact value "1" checks the box. Any other value leaves the fresh
                 ' control at its default.
-                If Not String.IsNullOrEmpty(OptEOF) And OptEOF = "1" Then
+                If Not String.IsNullOrEmpty(OptEOF) And OptEOF = clsConstantUtil.CHECK_YES Then
                     ucTabPage.chkEOF.Checked = True
                 End If
-                If Not String.IsNullOrEmpty(OptCRLF) And OptCRLF = "1" Then
+                If Not String.IsNullOrEmpty(OptCRLF) And OptCRLF = clsConstantUtil.CHECK_YES Then
                     ucTabPage.chkNewLine.Checked = True
                 End If
-                If Not String.IsNullOrEmpty(OptZeroFill) And OptZeroFill = "1" Then
+                If Not String.IsNullOrEmpty(OptZeroFill) And OptZeroFill = clsConstantUtil.CHECK_YES Then
                     ucTabPage.chkZeroFill.Checked = True
                 End If
 
@@ -291,13 +291,13 @@ Partial Public Class frmMain
                 Dim OptCRLF As String = clsIniUtil.GetIni(sectionName, "CHECK_CRLF", String.Empty, "zengin.ini")
                 Dim OptZeroFill As String = clsIniUtil.GetIni(sectionName, "CHECK_ZERO_FILL", String.Empty, "zengin.ini")
 
-                If Not String.IsNullOrEmpty(OptEOF) And OptEOF = "1" Then
+                If Not String.IsNullOrEmpty(OptEOF) And OptEOF = clsConstantUtil.CHECK_YES Then
                     ucTabPage.chkEOF.Checked = True
                 End If
-                If Not String.IsNullOrEmpty(OptCRLF) And OptCRLF = "1" Then
+                If Not String.IsNullOrEmpty(OptCRLF) And OptCRLF = clsConstantUtil.CHECK_YES Then
                     ucTabPage.chkNewLine.Checked = True
                 End If
-                If Not String.IsNullOrEmpty(OptZeroFill) And OptZeroFill = "1" Then
+                If Not String.IsNullOrEmpty(OptZeroFill) And OptZeroFill = clsConstantUtil.CHECK_YES Then
                     ucTabPage.chkZeroFill.Checked = True
                 End If
 
