@@ -1,10 +1,7 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
-Imports zengin.clsScriptUtil
-Imports zengin.clsExcelUtil
 Imports zengin.clsConstantUtil
 Imports zengin.clsCodeUtil
-Imports zengin.clsExcelUtil.clsXlApp
 Imports Microsoft.Office.Interop
 
 Partial Public Class frmMain

@@ -1,7 +1,7 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>
-''' Jobs 3, 4, 11 and 12: opening a workbook, reading its rows, columns from headings and from the
+''' Opening a workbook, reading its rows, columns from headings and from the
 ''' selected cell, through frmMain and the Excel stand-in.
 ''' </summary>
 Public Class ExcelTests

@@ -2,7 +2,7 @@ Imports System.Text
 Imports iTextSharp.text.pdf
 
 ''' <summary>
-''' Jobs 5 and 6: the transfer file and the transfer request PDF, from the window.
+''' The transfer file and the transfer request PDF, from the window.
 ''' </summary>
 Public Class OutputTests
 

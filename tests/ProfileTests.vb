@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 7, 8 and 9: payer profiles saved, shown on the main tab, added and deleted.
+''' Payer profiles saved, shown on the main tab, added and deleted.
 ''' </summary>
 Public Class ProfileTests
 

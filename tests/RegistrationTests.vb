@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 13: registration is refused here, and the paid parts open only behind payAuth.
+''' Registration is refused here, and the paid parts open only behind payAuth.
 ''' </summary>
 Public Class RegistrationTests
 

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Jobs 2, 10 and 14: the transfer date calendar, the Excel column settings and closing.
+''' The transfer date calendar, the Excel column settings and closing.
 ''' </summary>
 Public Class SettingsTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 1 (start), job 14 (closing) and the ini stand-in behind them.
+''' Start, closing and the ini stand-in behind them.
 ''' </summary>
 Public Class StartTests
 
